@@ -1,0 +1,218 @@
+Imports RenleTro
+Imports RenleTro.RFID
+Imports RenleTro.RFID.ThingMagic.C1G2
+Imports Singletons
+
+Partial Public Class frmMain
+  Inherits System.Windows.Forms.Form
+
+#Region "Member Attributes"
+
+#End Region
+
+#Region "Private Methods"
+
+#Region "RFID / Crate Processing"
+
+  Private Sub PopulateTagList(ByVal e_NewOperationTags As List(Of RenleTro.RFID.ThingMagic.C1G2.RFIDTag))
+
+    Me.SuspendLayout()
+
+    For Each newEpcTag As RFIDTag In e_NewOperationTags
+
+      Dim taskTagEpcString As String = newEpcTag.EPCData.ToHexString
+
+      Dim newCrateLVI As ListViewItem
+
+      ' Rows are looked up by Name, which is set to the EPC hex string below, so a repeat sighting
+      ' only updates a row if that Name is kept.
+      Dim lvis() As ListViewItem = Me.ListView1.Items.Find(taskTagEpcString, ResourceBlob.ReadInt32(1904) <> 0)
+
+      If lvis IsNot Nothing Then
+
+        If lvis.Length > ResourceBlob.ReadInt32(1908) Then
+
+          newCrateLVI = lvis(ResourceBlob.ReadInt32(1912))
+
+          Dim iListViewSubItem As ListViewItem.ListViewSubItem = newCrateLVI.SubItems(ResourceBlob.ReadInt32(1916))
+
+          Dim iNumber As Integer = Integer.Parse(newCrateLVI.SubItems(ResourceBlob.ReadInt32(1920)).Text) + ResourceBlob.ReadInt32(1924)
+
+          iListViewSubItem.Text = iNumber.ToString
+
+          newCrateLVI.BackColor = Color.White
+          ' The last-seen time that UpdateTagAges reads.
+          newCrateLVI.Tag = DateTime.Now
+
+          Continue For
+        End If
+
+      End If
+
+      Dim iSubItems(ResourceBlob.ReadInt32(1928) - 1) As String
+      iSubItems(ResourceBlob.ReadInt32(1932)) = taskTagEpcString
+      iSubItems(ResourceBlob.ReadInt32(1936)) = ResourceBlob.ReadInt32(1940).ToString
+
+      newCrateLVI = New ListViewItem(iSubItems)
+      newCrateLVI.Name = taskTagEpcString
+      newCrateLVI.BackColor = Color.White
+      newCrateLVI.Tag = DateTime.Now
+      newCrateLVI.Selected = ResourceBlob.ReadInt32(1944) <> 0
+
+      Me.ListView1.Items.Insert(ResourceBlob.ReadInt32(1948), newCrateLVI)
+
+      ' Counts new rows only; repeat sightings of a listed tag do not change it.
+      _lastTagId += ResourceBlob.ReadInt32(1952)
+
+      Me.lblTagCount.Text = _lastTagId.ToString
+
+    Next
+
+    Me.ResumeLayout()
+
+  End Sub
+
+  Private Sub UpdateTagAges()
+
+    Me.SuspendLayout()
+
+    For Each iListViewItem As ListViewItem In Me.ListView1.Items
+
+      If iListViewItem.Tag IsNot Nothing Then
+
+        Dim lvitag_time As DateTime
+        If TypeOf iListViewItem.Tag Is DateTime Then
+          lvitag_time = CType(iListViewItem.Tag, DateTime)
+        Else
+          ' A Tag that is not a DateTime gives a very large elapsed time, which the cap on minutes
+          ' below then limits.
+          lvitag_time = DateTime.MinValue
+        End If
+
+        Dim time_elapsed As TimeSpan = DateTime.Now - lvitag_time
+
+        ' CInt rounds to the nearest whole minute, with halves going to even, so 2.5 minutes
+        ' becomes 2.
+        Dim minutes As Integer = CInt(time_elapsed.TotalMinutes)
+
+        If minutes >= ResourceBlob.ReadInt32(1956) Then
+
+          If minutes > ResourceBlob.ReadInt32(1960) Then
+            minutes = ResourceBlob.ReadInt32(1964)
+          End If
+
+          Dim iTotalSpare As Double = (minutes - ResourceBlob.ReadInt32(1968)) / ResourceBlob.ReadDouble(1972)
+
+          Dim iA As Integer = ResourceBlob.ReadInt32(1980)
+          Dim iR As Integer = ResourceBlob.ReadInt32(1984)
+          Dim iG As Integer = ResourceBlob.ReadInt32(1988) - CInt(ResourceBlob.ReadDouble(1992) * iTotalSpare)
+          Dim iB As Integer = ResourceBlob.ReadInt32(2000) - CInt(ResourceBlob.ReadDouble(2004) * iTotalSpare)
+
+          ' Color.FromArgb throws if any component falls outside 0 to 255, so the cap on minutes
+          ' limits how far iG and iB can drop.
+          iListViewItem.BackColor = Color.FromArgb(iA, iR, iG, iB)
+
+          ' Once the rounded age equals this threshold, Tag is cleared, so later passes skip the
+          ' row and its colour stays fixed until PopulateTagList sees the tag again and restores a
+          ' timestamp.
+          If minutes = ResourceBlob.ReadInt32(2012) Then
+            iListViewItem.Tag = Nothing
+          End If
+
+        End If
+
+      End If
+
+    Next
+
+    Me.ResumeLayout()
+
+  End Sub
+
+#End Region
+
+#Region "Form - UI Updates"
+
+  Private Sub UpdateRunControls()
+
+    ' Requires _readerControl to be set.
+    RenleTro.CabineTRACK.Lordezo.HostControl.InitAndOrQueueWorkFor(_hostControl, _runMode = RunModes.Camera, ResourceBlob.ReadInt32(2020) <> 0, _readerControl.IsConnected)
+
+  End Sub
+
+  Private Sub RefreshHostStatus()
+
+    ' These defaults are shown when no host control exists.
+    Dim isConnected As Boolean = ResourceBlob.ReadInt32(2024) <> 0
+    Dim pendingCount As Integer = ResourceBlob.ReadInt32(2028)
+
+    If _hostControl IsNot Nothing Then
+      isConnected = _hostControl.IsConnected
+      pendingCount = _hostControl.PendingCount
+    End If
+
+    Dim statusText As String = String.Format(ResourceLookup.GetText(4612), If(isConnected, ResourceLookup.GetText(4648), ResourceLookup.GetText(4631)))
+
+    If pendingCount > ResourceBlob.ReadInt32(2032) Then
+      statusText = statusText & String.Format(ResourceLookup.GetText(4663), pendingCount)
+    End If
+
+    Me.lblHostStatus.Text = statusText
+    Me.lblHostStatus.BackColor = If(isConnected, Color.LimeGreen, Color.White)
+    Me.lblHostStatus.ForeColor = If(isConnected, Color.Black, Color.Red)
+
+  End Sub
+
+  ''' <summary>
+  ''' _runMode must be set first, because UpdateRunControls reads it.
+  ''' </summary>
+  Private Sub SetRunMode(ByVal mode As RunModes)
+
+    _runMode = mode
+    UpdateControls()
+    UpdateRunControls()
+
+  End Sub
+
+  Private Sub OnActiveChanged(ByVal active As Boolean)
+
+    _active = active
+
+    If _active Then
+      ' Records whether Start had focus when work began, so focus can be returned to it when
+      ' activity ends.
+      Me.btnStart.Tag = If(Me.btnStart.Focused, ResourceLookup.GetText(4676), "")
+    ElseIf CStr(Me.btnStart.Tag) = ResourceLookup.GetText(4676) Then
+      Me.btnStart.Focus()
+    End If
+
+    Me.Cursor = If(_active, Cursors.WaitCursor, Cursors.Default)
+
+    UpdateControls()
+
+  End Sub
+
+  Private Sub RefreshReaderStatus()
+
+    Dim isConnected As Boolean = ResourceBlob.ReadInt32(2040) <> 0
+    Dim portName As String = ResourceLookup.GetText(4691)
+
+    If _readerControl IsNot Nothing Then
+      isConnected = _readerControl.IsConnected
+      portName = _readerControl.PortName
+    End If
+
+    Me.lblReaderStatus.Text = String.Format(ResourceLookup.GetText(4698), portName)
+    Me.lblReaderStatus.BackColor = If(isConnected, Color.LimeGreen, Color.White)
+    Me.lblReaderStatus.ForeColor = If(isConnected, Color.Black, Color.Red)
+
+  End Sub
+
+  Private Sub Placeholder()
+  End Sub
+
+#End Region
+
+#End Region
+
+End Class

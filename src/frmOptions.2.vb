@@ -1,0 +1,112 @@
+Option Compare Text
+Option Strict On
+Imports RenleTro
+Imports RenleTro.CabineTRACK.AWC
+Imports RenleTro.RFID
+Imports RenleTro.CabineTRACK
+Imports RenleTro.Windows.Forms
+
+Partial Public Class frmOptions
+    Inherits System.Windows.Forms.Form
+
+
+    ''' <summary>
+    ''' Every list is filled before LoadSettings runs, so the saved settings can select entries that
+    ''' already exist.
+    ''' </summary>
+    Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        MyBase.OnLoad(e)
+
+        ' Each top-level control takes its Enabled state from _enabledFlag each time the dialog
+        ' loads.
+        For Each ctl As Control In Controls
+            ctl.Enabled = _enabledFlag
+        Next
+        ' The active tab is cleared so that the dialog always opens on the General tab.
+        _activeTabPage = Nothing
+        HighlightTabButton(btnGeneral)
+        ShowTabForButton(btnGeneral)
+
+        cmdSelectedDevice.Items.Clear()
+
+        Dim codes As List(Of FTDI.FTDI.DeviceInfo)
+        Dim sts As FTDI.FTDI.StatusCode
+
+        codes = Nothing
+        sts = FTDI.FTDI.StatusCode.StBufferTooSmall
+        If ListDevices(codes, sts) Then
+            For Each devinfo As FTDI.FTDI.DeviceInfo In codes
+                ' Only Ft232H readers are listed. Each Add result becomes the SelectedIndex, so
+                ' the last matching device ends up selected.
+                If devinfo.ID = FTDI.FTDI.DeviceType.Ft232H Then
+                    cmdSelectedDevice.SelectedIndex = cmdSelectedDevice.Items.Add(devinfo.SerialNumber)
+                End If
+            Next
+        End If
+
+        cboProcessCode.Items.Clear()
+        mProcCodes = New SortedList(Of Int32, ProcessCodes)
+        For Each code As ProcessCodes In [Enum].GetValues(GetType(ProcessCodes))
+
+            If Not code.ToString().Equals("-") Then
+                ' The key is the combo item index, not the enum value. For example, the third item
+                ' added maps key 2 to its code, whatever that code's numeric value is.
+                mProcCodes.Add(cboProcessCode.Items.Add(code), code)
+            End If
+        Next
+
+        cboFilter.Items.Clear()
+        For Each code As FilterValues In [Enum].GetValues(GetType(FilterValues))
+
+            If Not code.ToString().Equals("-") Then
+                Dim idx As Int32
+                idx = cboFilter.Items.Add(code)
+            End If
+        Next
+
+        _validator = New FormValidator()
+        AddHandler _validator.MovingFocusToControl, AddressOf mValidator_MovingFocusToControl
+
+        LoadSettings()
+    End Sub
+
+    Private Sub ValidateConfiguration(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' The stored password is a hash, so the entered text is hashed before the comparison. The
+        ' fields are cleared only after a successful change.
+        If HashPassword(txtCurrentPassword.Text) = App.Configuration.Password Then
+            If txtNewPassword1.Text = txtNewPassword2.Text Then
+                ' The new password is written to the configuration right away, so a later Cancel
+                ' does not undo it.
+                App.Configuration.Password = HashPassword(txtNewPassword1.Text)
+                Dim saved As Boolean = App.Configuration.Write()
+                txtCurrentPassword.Text = Nothing
+                txtNewPassword1.Text = Nothing
+                txtNewPassword2.Text = Nothing
+                Return
+            End If
+            MessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return
+        End If
+        MessageBox.Show("", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+    End Sub
+
+    Private Sub OnSqlTestClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSQLTest.Click
+        ' Login fields are locked while the test runs so the connection string cannot change
+        ' mid-test.
+        grpSQLLogin.Enabled = False
+        RunScript(BuildConnectionString())
+        grpSQLLogin.Enabled = True
+    End Sub
+
+    Private Sub OnOkClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' The dialog stays open, with nothing saved, unless all values are loaded.
+        If AllValuesLoaded() Then
+            SaveSettings()
+            DialogResult = System.Windows.Forms.DialogResult.OK
+        End If
+    End Sub
+
+    Private Sub OnCancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        DialogResult = System.Windows.Forms.DialogResult.Cancel
+    End Sub
+End Class

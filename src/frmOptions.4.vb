@@ -1,0 +1,295 @@
+Imports RenleTro.Windows.Forms
+Imports RenleTro.CabineTRACK.CALVENEX
+
+Partial Class frmOptions
+    Inherits System.Windows.Forms.Form
+
+#Region " Member Variables "
+
+#End Region
+
+#Region " Configuration Actions "
+
+    Private Sub SaveSettings()
+        App.Configuration.PlantCode = Me.plantCodeBox.Text
+        App.Configuration.MfrCode = Me.mfrCodeBox.Text
+        App.Configuration.EnableEmailNotifications = Me.enableEmailNotificationsCheck.Checked
+
+        ' mProcCodes is keyed by combo position. With no selection the index is -1, and the lookup
+        ' throws.
+        App.Configuration.ProcessCode = CByte(mProcCodes(Me.processCodeCombo.SelectedIndex))
+        App.Configuration.FilterValue = CByte(Me.filterValueCombo.SelectedIndex)
+
+        ' CInt and IPAddress.Parse throw on bad text. Values assigned before the failure stay
+        ' changed, and Save is never reached.
+        App.Configuration.StationId = CInt(Me.stationIdBox.Text)
+        App.Configuration.RfidPower = CInt(Me.rg900PowerBox.Text)
+
+        ' Only the time of day is kept, without seconds.
+        Dim _dtValue As Date = Me.shift1StartTimePicker2.Value
+        App.Configuration.Shift1Start = ToTimeSpanOfDay(_dtValue.TimeOfDay)
+
+        _dtValue = Me.shift2StartTimePicker2.Value
+        App.Configuration.Shift2Start = ToTimeSpanOfDay(_dtValue.TimeOfDay)
+
+        _dtValue = Me.shift3StartTimePicker2.Value
+        App.Configuration.Shift3Start = ToTimeSpanOfDay(_dtValue.TimeOfDay)
+
+        App.Configuration.RfidSerialNumber = Me.rg900SerialNumberCombo.SelectedItem
+        App.Configuration.HostIpAddress = Net.IPAddress.Parse(Me.hostIpAddressBox.Text)
+
+        App.Configuration.SqlServer = Me.sqlServerBox.Text
+        App.Configuration.SqlDatabase = Me.databaseNameBox.Text
+
+        App.Configuration.SqlIntegratedSecurity = (Me.sqlLoginCheck.Checked = False)
+
+        If Me.sqlLoginCheck.Checked Then
+            App.Configuration.SqlUserId = Me.sqlUserIdBox.Text
+            App.Configuration.SqlPassword = Me.sqlPasswordBox.Text
+        Else
+            ' Credentials are cleared under integrated security so that old ones are not saved.
+            App.Configuration.SqlUserId = ""
+            App.Configuration.SqlPassword = ""
+        End If
+
+        App.Configuration.Save()
+
+    End Sub
+
+#End Region
+
+#Region " Reset Options Requirement "
+
+    Private Sub OnConnectionModeChanged(sender As Object, e As EventArgs)
+
+        Me.sqlLoginPanel.Enabled = Me.sqlLoginCheck.Checked
+
+        ' Login fields are checked only while SQL login is selected.
+        If Me.sqlLoginCheck.Checked Then
+
+            Call _validator.AddControl(Me.sqlUserIdBox, App.Configuration.SqlUserId)
+            Call _validator.AddControl(Me.sqlPasswordBox, App.Configuration.SqlPassword)
+
+        Else
+
+            Call _validator.RemoveControl(Me.sqlUserIdBox)
+            Call _validator.RemoveControl(Me.sqlPasswordBox)
+
+        End If
+
+    End Sub
+
+#End Region
+
+#Region " SQL Connection "
+
+    Private Function BuildConnectionString() As String
+
+        Dim builder As New SqlClient.SqlConnectionStringBuilder
+
+        builder.ApplicationName = My.Application.Info.ProductName
+
+        ' The connection timeout is in seconds.
+        builder.ConnectTimeout = 15
+
+        builder.DataSource = Me.sqlServerBox.Text
+
+        builder.InitialCatalog = Me.databaseNameBox.Text
+
+        If Not Me.sqlLoginCheck.Checked Then
+
+            builder.IntegratedSecurity = True
+
+        Else
+
+            builder.IntegratedSecurity = False
+            builder.UserID = Me.sqlUserIdBox.Text
+            builder.Password = Me.sqlPasswordBox.Text
+
+        End If
+
+        Return builder.ConnectionString
+
+    End Function
+
+    Private Sub RunScript(ByVal sqlTest As String)
+
+        Dim _connStr As String = sqlTest
+
+        Try
+
+            ' The connection is only opened and then closed, to test it. No script is run.
+            Using _connTest As New SqlClient.SqlConnection()
+
+                _connTest.ConnectionString = _connStr
+
+                _connTest.Open()
+
+                _connTest.Close()
+
+            End Using
+
+            ' This is recorded only after Open succeeds.
+            _lastResult = _connStr
+
+            MessageBox.Show(My.Resources.ResourceManager.GetString("UpdateInitialCatalogMsg"), My.Resources.ResourceManager.GetString("SuccessCaption"), MessageBoxButtons.OK, MessageBoxIcon.Information)
+
+        Catch _sqlExc As SqlClient.SqlException
+
+            Dim _errMsg As DialogResult = MessageBox.Show(_sqlExc.Message, My.Resources.ResourceManager.GetString("SqlFailCaption"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+
+        Catch _exc As Exception
+
+            MessageBox.Show(_exc.Message, My.Resources.ResourceManager.GetString("SqlFailCaption"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+
+        End Try
+
+    End Sub
+
+#End Region
+
+#Region " Tab Layouts "
+
+    Private Sub ShowTabForButton(ByVal uiButton As Button)
+
+        If uiButton IsNot Nothing Then
+
+            ' The tab page name is "_button" plus the button name without its first three
+            ' characters, so "btnDatabase" maps to "_buttonDatabase". Names shorter than three
+            ' characters throw here.
+            Dim _tabPage As TabPage = TryCast(FindControlRecursive(Me.optionsTabControl2, String.Concat("_button", uiButton.Name.Substring(3))), TabPage)
+
+            Call ShowTab(_tabPage, uiButton)
+
+        End If
+
+    End Sub
+
+    Private Sub ShowTab(ByVal tabPage As TabPage, ByVal uiButton As Button)
+
+        If tabPage IsNot Nothing Then
+
+            ' Reselecting the active tab does nothing, so the label keeps its current text.
+            If Not tabPage.Equals(_activeTabPage) Then
+
+                Me.optionsTabControl2.SelectedTab = tabPage
+
+                _activeTabPage = tabPage
+
+                If uiButton Is Nothing Then uiButton = FindTabButton(Me.menuLayoutPanel2, GetTabTitle(tabPage))
+
+                If uiButton IsNot Nothing Then
+
+                    Me.optionNameLabel2.Text = String.Concat(uiButton.Text, "_selected")
+
+                Else
+
+                    Me.optionNameLabel2.Text = "not_resolved_selected"
+
+                End If
+
+            End If
+
+        End If
+
+    End Sub
+
+    Private Function FindTabButton(ByVal tlp As TableLayoutPanel, ByVal buttonName As String) As Button
+
+        If tlp Is Nothing Then
+            FindTabButton = Nothing
+        Else
+            FindTabButton = TryCast(FindControlRecursive(tlp, buttonName), Button)
+        End If
+
+    End Function
+
+    ''' <summary>
+    ''' Checks all direct children first and only then searches deeper, so a direct child wins over
+    ''' a deeper control with the same name. Names are compared case-insensitively. Returns Nothing
+    ''' when no match is found.
+    ''' </summary>
+    Private Function FindControlRecursive(ByVal parent As Control, ByVal controlName As String) As Control
+
+        For Each _child As Control In parent.Controls
+
+            If String.Compare(_child.Name, controlName, True) = 0 Then
+
+                Return _child
+
+            End If
+
+        Next
+
+        For Each _child As Control In parent.Controls
+
+            Dim _found As Control = FindControlRecursive(_child, controlName)
+
+            If _found IsNot Nothing Then
+
+                Return _found
+
+            End If
+
+        Next
+
+        Return Nothing
+
+    End Function
+
+    Private Function GetTabTitle(ByVal tabPage As TabPage) As String
+
+        ' This uses the same mapping as ShowTabForButton, but from the tab page name.
+        Return String.Concat("_button", tabPage.Name.Substring(3))
+
+    End Function
+
+#End Region
+
+#Region " Menu Button Actions "
+
+    Private Sub OnTabButtonClick(ByVal sender As Object, e As EventArgs)
+
+        Dim _button As Button = TryCast(sender, Button)
+
+        Call HighlightTabButton(_button)
+
+    End Sub
+
+    Private Sub HighlightTabButton(ByVal selectedButton As Button)
+
+        ' Every control in menuLayoutPanel2 must be a Button, or this loop throws. All buttons are
+        ' reset first, so at most one stays highlighted.
+        For Each _tabBtn As Button In Me.menuLayoutPanel2.Controls
+
+            _tabBtn.BackColor = SystemColors.Control
+
+        Next
+
+        ' A sender that is not a Button clears all highlights and does not change the tab.
+        If selectedButton IsNot Nothing Then
+
+            selectedButton.BackColor = SystemColors.Highlight
+
+            Call ShowTabForButton(selectedButton)
+
+        End If
+
+    End Sub
+
+#End Region
+
+#Region " Helpers "
+
+    ''' <summary>
+    ''' Keeps only hours and minutes, so 06:59:42.5 is stored as 06:59:00.
+    ''' </summary>
+    Private Shared Function ToTimeSpanOfDay(ByVal value As TimeSpan) As TimeSpan
+
+        Return New TimeSpan(value.Hours, value.Minutes, 0)
+
+    End Function
+
+#End Region
+
+End Class
