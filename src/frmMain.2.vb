@@ -1,8 +1,7 @@
-Imports NorthernApex.RFID.EPCglobal
-Imports NorthernApex.RFID.EPCglobal.TDS
-Imports NorthernApex.RFID.ThingMagic
-Imports NorthernApex.CabineTRACK.Primewood
-Imports NorthernApex.CabineTRACK.AWC
+Imports RenleTro.RFID.EPCglobal
+Imports RenleTro.RFID.ThingMagic
+Imports RenleTro.CabineTRACK.Lordezo
+Imports RenleTro.CabineTRACK.CALVENEX
 
 Partial Public Class frmMain
     Inherits Form
@@ -15,16 +14,16 @@ Partial Public Class frmMain
         ' Acts only during tag initialization. Returning to Idle lets the timer resume read
         ' cycles.
         If _runMode = RunModes.TagInitialization Then
-            Me.lblMessage.Text = Nothing
+            Me.lblMessageValue.Text = Nothing
             Me.SetRunMode(RunModes.Idle)
             If clearInputs Then
-                Me.txtTagNumber.Text = Nothing
-                Me.lblTagType.Text = Nothing
-                Me.txtStartNumber.Text = Nothing
+                Me.txtItemNumber.Text = Nothing
+                Me.lblItemNumDescription.Text = Nothing
+                Me.txtQuantity.Text = Nothing
                 Me.txtComment.Text = ""
-                Me.btnStart.Enabled = True
+                Me.btnTagInitStartStop.Enabled = True
             End If
-            Me.txtTagNumber.Focus()
+            Me.txtItemNumber.Focus()
         End If
     End Sub
 
@@ -44,11 +43,11 @@ Partial Public Class frmMain
                 _tagManager.Increment()
             End If
 
-            Me.lblStatus.Text = ""
-            Me.lblStatus.ForeColor = Color.Green
-            Me.lblLastTag.Text = record.TagId.ToString()
+            Me.lblResultValue.Text = ""
+            Me.lblResultValue.ForeColor = Color.Green
+            Me.lblLastTagIdValue.Text = record.TagId.ToString()
             _currentTag = Nothing
-            CheckForTagSkipPossibility()
+            DisplayNextTag()
         Else
 
             ' Only a write error moves the initialize batch index on, so the next tag gets a fresh
@@ -60,15 +59,15 @@ Partial Public Class frmMain
                     If Not _isFilterEnabled Then
                         _tagManager.Increment()
                     End If
-                    CheckForTagSkipPossibility()
+                    DisplayNextTag()
 
             End Select
 
-            Me.lblStatus.Text = String.Format("", record.RadioStatus)
-            Me.lblStatus.ForeColor = Color.Red
+            Me.lblResultValue.Text = String.Format("", record.RadioStatus)
+            Me.lblResultValue.ForeColor = Color.Red
         End If
 
-        Me.OnActiveChanged(True)
+        Me.OnActiveChanged(False)
 
         ' End batch run if converting or initializing N tags.
         If (_itemCount > 0) And Not (_attemptCount < _itemCount) Then
@@ -87,8 +86,8 @@ Partial Public Class frmMain
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub OnOptionsRequested(ByVal sender As Object, ByVal e As EventArgs)
-        If CheckPassword(App.Configuration.OptionsPassword) Then
+    Private Sub OnOptionsRequested(ByVal sender As Object, ByVal e As EventArgs) Handles btnOptions.Click
+        If CheckPassword(App.Configuration.AdminPasswordHash) Then
             ' The second argument tells the dialog whether the form is running, meaning not idle.
             Dim form = New frmOptions(_readerControl, (_runMode <> RunModes.Idle))
             Try
@@ -101,46 +100,48 @@ Partial Public Class frmMain
 
                 ' Values are captured before the dialog opens so changes made in it can be
                 ' detected afterwards.
-                oldDisplay = App.Configuration.DisplayDefault
-                oldReader = App.Configuration.ReaderDefault
-                oldBoard = App.Configuration.BoardType
-                oldProduct = App.Configuration.ProductType
-                oldRegion = App.Configuration.DefaultSettings
+                oldDisplay = App.Configuration.MfrCode
+                oldReader = App.Configuration.PlantCode
+                oldBoard = App.Configuration.StationId
+                oldProduct = App.Configuration.FilterValue
+                oldRegion = App.Configuration.DefaultProcessCode
 
 
                 Dim oldTimeStamp As TimeSpan
                 Dim oldScrapTimeStamp As TimeSpan
                 Dim oldTestTimeStamp As TimeSpan
 
-                oldTimeStamp = App.Configuration.BatchWait
-                oldScrapTimeStamp = App.Configuration.ScrapBatchWait
-                oldTestTimeStamp = App.Configuration.TestBatchWait
+                oldTimeStamp = App.Configuration.Shift1StartTime
+                oldScrapTimeStamp = App.Configuration.Shift2StartTime
+                oldTestTimeStamp = App.Configuration.Shift3StartTime
 
 
                 Dim oldUser As String
-                oldUser = App.Configuration.CurrentUser
+                oldUser = App.Configuration.HostIpAddress
 
 
                 Dim result As DialogResult = form.ShowDialog()
 
 
-                ' A changed user resets the host connection and reconnects it.
-                If App.Configuration.CurrentUser <> oldUser Then
+                ' A changed host address resets the host connection and reconnects it there.
+                If App.Configuration.HostIpAddress <> oldUser Then
+                    _hostControl.Address = App.Configuration.HostIpAddress
                     _hostControl.Reset(True, True, True)
                     _hostControl.Disconnect(1000)
                     _hostControl.Connect()
                 End If
 
 
-                If oldTimeStamp <> App.Configuration.BatchWait OrElse oldScrapTimeStamp <> App.Configuration.ScrapBatchWait OrElse _
-                oldTestTimeStamp <> App.Configuration.TestBatchWait Then
-                    _shiftManager = New ShiftManager(App.Configuration.BatchWait, App.Configuration.ScrapBatchWait, App.Configuration.TestBatchWait)
+                If oldTimeStamp <> App.Configuration.Shift1StartTime OrElse oldScrapTimeStamp <> App.Configuration.Shift2StartTime OrElse _
+                oldTestTimeStamp <> App.Configuration.Shift3StartTime Then
+                    _shiftManager = New ShiftManager(App.Configuration.Shift1StartTime, App.Configuration.Shift2StartTime, App.Configuration.Shift3StartTime)
+                    AddHandler _shiftManager.OnShiftChange, AddressOf shiftChange
                     UpdateStatusLabel()
                     ' Built after the new shift manager so it takes the new batch timings.
                     _tagManager = New TagManager(_shiftManager)
-                ElseIf App.Configuration.DisplayDefault <> oldDisplay OrElse App.Configuration.ReaderDefault <> oldReader OrElse _
-                App.Configuration.BoardType <> oldBoard OrElse App.Configuration.ProductType <> oldProduct OrElse _
-                App.Configuration.DefaultSettings <> oldRegion Then
+                ElseIf App.Configuration.MfrCode <> oldDisplay OrElse App.Configuration.PlantCode <> oldReader OrElse _
+                App.Configuration.StationId <> oldBoard OrElse App.Configuration.FilterValue <> oldProduct OrElse _
+                App.Configuration.DefaultProcessCode <> oldRegion Then
                     ' Timings are unchanged, so the current shift manager is kept and only the tag
                     ' manager is rebuilt for the new defaults.
                     _tagManager = New TagManager(_shiftManager)
@@ -174,12 +175,12 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub SetCurrentTag(ByVal tag As IAWCTag)
-        ' Marks the form inactive while a write is pending; HandleTagRecord marks it active again
-        ' once the result arrives.
-        Me.OnActiveChanged(False)
+        ' Marks the form busy while a write is pending; HandleTagRecord clears it once the result
+        ' arrives.
+        Me.OnActiveChanged(True)
 
-        Me.lblStatus.Text = ""
-        Me.lblStatus.ForeColor = Color.Green
+        Me.lblResultValue.Text = ""
+        Me.lblResultValue.ForeColor = Color.Green
         ' Held until a successful write clears it.
         _currentTag = tag
 
@@ -191,26 +192,24 @@ Partial Public Class frmMain
         _readerControl.ConvertTag(1, CType(tag, EPCEncoding))
     End Sub
 
-    Private Sub OnTimerTick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnTimerTick(ByVal sender As Object, ByVal e As EventArgs) Handles btnReadTagsStartStop.Click
         If IsRunning Then
-            ' Each tick alternates reading: Idle starts a read and switches to ReadTags, and the
-            ' next tick stops it and returns to Idle.
+            ' Each click alternates reading: Idle starts a read and switches to ReadTags, and the
+            ' next click stops it and returns to Idle.
             Select Case _runMode
                 Case RunModes.Idle
                     Me.HandleIdle()
-                Case RunModes.TagInitialization
-                    Me.frmLabel3x3.UnlockControls(True)
                 Case RunModes.ReadTags
                     Me.HandleReadTags()
             End Select
         End If
     End Sub
 
-    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs)
-        ' The list and the counter shown on the form start empty on every load.
-        Me.lstTags.Items.Clear()
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles btnClearInventory.Click
+        ' Clear empties the list and the counter shown on the form.
+        Me.lvwInventory.Items.Clear()
         _lastTagId = 0
-        Me.lblCount.Text = _lastTagId.ToString()
+        Me.lblReadTagCount.Text = _lastTagId.ToString()
     End Sub
 
     Private Sub HandleIdle()
@@ -230,7 +229,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub OnRefreshClicked(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnRefreshClicked(ByVal sender As Object, ByVal e As EventArgs) Handles tmrInventoryColorUpdate.Tick
         UpdateTagAges()
     End Sub
 
@@ -253,6 +252,6 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub UpdateStatusLabel()
-        Me.tsslShift.Text = String.Format("", _shiftManager.BatchCount.ToString(), _shiftManager.CurrentShift)
+        Me.tsslCurrentShift.Text = String.Format("", _shiftManager.BatchCount.ToString(), _shiftManager.CurrentShift)
     End Sub
 End Class

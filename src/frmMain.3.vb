@@ -1,5 +1,5 @@
 Imports RenleTro.Logger
-Imports RenleTro.CabineTRACK.AWC
+Imports RenleTro.CabineTRACK.CALVENEX
 Imports RenleTro.CabineTRACK.Lordezo
 Imports CabineTRACK_Tag_Initializer.TagManager
 Imports CabineTRACK_Tag_Initializer.ShiftManager
@@ -21,22 +21,22 @@ Partial Public Class frmMain
         ' Starts False so that an exception, or no current tag, leaves the write button disabled.
         Dim enableWrite As Boolean = False
         Try
-            Dim tag As IAWCTag = _tagManager.CurrentTag
+            Dim tag As IAWCTag = _tagManager.NextTag
             If tag IsNot Nothing Then
                 Dim tagText As String = tag.TagID
                 If _isFilterEnabled Then
                     tagText = Replace(tagText, "", "")
                 End If
-                lblTagId.Text = tagText
+                lblNextTagIdValue.Text = tagText
                 enableWrite = True
             Else
-                lblMessage.Text = ""
+                lblMessageValue.Text = ""
             End If
-            lblMessage.Text = Nothing
-            lblMessage.ForeColor = System.Drawing.Color.Black
+            lblMessageValue.Text = Nothing
+            lblMessageValue.ForeColor = System.Drawing.Color.Black
         Catch ex As Exception
-            lblMessage.Text = ex.ToString()
-            lblMessage.ForeColor = System.Drawing.Color.Red
+            lblMessageValue.Text = ex.ToString()
+            lblMessageValue.ForeColor = System.Drawing.Color.Red
         End Try
 
         ' An item count of zero or less means no target was set, so only the attempt count is
@@ -44,16 +44,16 @@ Partial Public Class frmMain
         ' the count no remainder is shown.
         If _itemCount > 0 Then
             If _attemptCount < _itemCount Then
-                lblProgress.Text = String.Format("", _attemptCount, _itemCount, _itemCount - _attemptCount)
+                lblCountStatus.Text = String.Format("", _attemptCount, _itemCount, _itemCount - _attemptCount)
             Else
-                lblProgress.Text = String.Format("", _attemptCount, _itemCount)
+                lblCountStatus.Text = String.Format("", _attemptCount, _itemCount)
             End If
         Else
-            lblProgress.Text = String.Format("", _attemptCount)
+            lblCountStatus.Text = String.Format("", _attemptCount)
         End If
 
         ' Writing is allowed only after a current tag has been shown without error.
-        cmdWriteTag.Enabled = enableWrite
+        btnWriteTag.Enabled = enableWrite
     End Sub
 
     Private Sub shiftChange(ByVal newShift As ShiftManager)
@@ -65,7 +65,7 @@ Partial Public Class frmMain
             Else
                 UpdateStatusLabel()
                 ' The next tag is shown only while the settings panel passes validation.
-                If _formValidator.IsFormValid(pnlSettings) Then
+                If _formValidator.IsFormValid(tbpTagInitializing) Then
                     DisplayNextTag()
                 End If
             End If
@@ -133,10 +133,10 @@ Partial Public Class frmMain
             If InvokeRequired Then
                 BeginInvoke(New M5eControl.ConnectionStatusChangedDelegate(AddressOf M5EConnStatusChanged), connected)
             Else
-                ' A reader connection change affects the status display, the COM settings group
+                ' A reader connection change affects the status display, the inputs and buttons
                 ' and the run controls together.
                 RefreshReaderStatus()
-                SetReaderComGroupEnabled()
+                UpdateControls()
                 UpdateRunControls()
             End If
         Catch ex As Exception
@@ -156,7 +156,7 @@ Partial Public Class frmMain
                 If _active And newState = M5eControl.CtrlState.IDLE Then
                     HandleTagRecord(New WriteTagRecord("", WriteTagRecord.TagError.Complete))
                 End If
-                Placeholder()
+                RefreshReaderStatus()
             End If
         Catch ex As Exception
             Logger.Log(LogLevel.Error, "frmMain.M5EStatusChange", ex.ToString())
@@ -191,10 +191,10 @@ Partial Public Class frmMain
             If InvokeRequired Then
                 BeginInvoke(New M5eControl.TagWriteResponseDelegate(AddressOf tagWriteResponse), sender, returnData)
             Else
-                ' Write responses count only in WriteTagScan mode and only while a run is active;
-                ' otherwise they are dropped.
+                ' Write responses count only in TagInitialization mode and only while a write is
+                ' pending; otherwise they are dropped.
                 Select Case _runMode
-                    Case RunModes.WriteTagScan
+                    Case RunModes.TagInitialization
                         If _active Then
                             HandleTagRecord(returnData)
                         End If

@@ -26,7 +26,7 @@ Partial Public Class frmMain
 
       ' Rows are looked up by Name, which is set to the EPC hex string below, so a repeat sighting
       ' only updates a row if that Name is kept.
-      Dim lvis() As ListViewItem = Me.ListView1.Items.Find(taskTagEpcString, ResourceBlob.ReadInt32(1904) <> 0)
+      Dim lvis() As ListViewItem = Me.lvwInventory.Items.Find(taskTagEpcString, ResourceBlob.ReadInt32(1904) <> 0)
 
       If lvis IsNot Nothing Then
 
@@ -59,12 +59,12 @@ Partial Public Class frmMain
       newCrateLVI.Tag = DateTime.Now
       newCrateLVI.Selected = ResourceBlob.ReadInt32(1944) <> 0
 
-      Me.ListView1.Items.Insert(ResourceBlob.ReadInt32(1948), newCrateLVI)
+      Me.lvwInventory.Items.Insert(ResourceBlob.ReadInt32(1948), newCrateLVI)
 
       ' Counts new rows only; repeat sightings of a listed tag do not change it.
       _lastTagId += ResourceBlob.ReadInt32(1952)
 
-      Me.lblTagCount.Text = _lastTagId.ToString
+      Me.lblReadTagCount.Text = _lastTagId.ToString
 
     Next
 
@@ -76,7 +76,7 @@ Partial Public Class frmMain
 
     Me.SuspendLayout()
 
-    For Each iListViewItem As ListViewItem In Me.ListView1.Items
+    For Each iListViewItem As ListViewItem In Me.lvwInventory.Items
 
       If iListViewItem.Tag IsNot Nothing Then
 
@@ -136,7 +136,7 @@ Partial Public Class frmMain
   Private Sub UpdateRunControls()
 
     ' Requires _readerControl to be set.
-    RenleTro.CabineTRACK.Lordezo.HostControl.InitAndOrQueueWorkFor(_hostControl, _runMode = RunModes.Camera, ResourceBlob.ReadInt32(2020) <> 0, _readerControl.IsConnected)
+    RenleTro.CabineTRACK.Lordezo.HostControl.InitAndOrQueueWorkFor(_hostControl, _runMode = RunModes.TagInitialization, ResourceBlob.ReadInt32(2020) <> 0, _readerControl.IsConnected)
 
   End Sub
 
@@ -157,9 +157,9 @@ Partial Public Class frmMain
       statusText = statusText & String.Format(ResourceLookup.GetText(4663), pendingCount)
     End If
 
-    Me.lblHostStatus.Text = statusText
-    Me.lblHostStatus.BackColor = If(isConnected, Color.LimeGreen, Color.White)
-    Me.lblHostStatus.ForeColor = If(isConnected, Color.Black, Color.Red)
+    Me.tsslHostStatus.Text = statusText
+    Me.tsslHostStatus.BackColor = If(isConnected, Color.LimeGreen, Color.White)
+    Me.tsslHostStatus.ForeColor = If(isConnected, Color.Black, Color.Red)
 
   End Sub
 
@@ -181,9 +181,9 @@ Partial Public Class frmMain
     If _active Then
       ' Records whether Start had focus when work began, so focus can be returned to it when
       ' activity ends.
-      Me.btnStart.Tag = If(Me.btnStart.Focused, ResourceLookup.GetText(4676), "")
-    ElseIf CStr(Me.btnStart.Tag) = ResourceLookup.GetText(4676) Then
-      Me.btnStart.Focus()
+      Me.btnTagInitStartStop.Tag = If(Me.btnTagInitStartStop.Focused, ResourceLookup.GetText(4676), "")
+    ElseIf CStr(Me.btnTagInitStartStop.Tag) = ResourceLookup.GetText(4676) Then
+      Me.btnTagInitStartStop.Focus()
     End If
 
     Me.Cursor = If(_active, Cursors.WaitCursor, Cursors.Default)
@@ -202,13 +202,34 @@ Partial Public Class frmMain
       portName = _readerControl.PortName
     End If
 
-    Me.lblReaderStatus.Text = String.Format(ResourceLookup.GetText(4698), portName)
-    Me.lblReaderStatus.BackColor = If(isConnected, Color.LimeGreen, Color.White)
-    Me.lblReaderStatus.ForeColor = If(isConnected, Color.Black, Color.Red)
+    Me.tsslRG900Status.Text = String.Format(ResourceLookup.GetText(4698), portName)
+    Me.tsslRG900Status.BackColor = If(isConnected, Color.LimeGreen, Color.White)
+    Me.tsslRG900Status.ForeColor = If(isConnected, Color.Black, Color.Red)
 
   End Sub
 
-  Private Sub Placeholder()
+  ''' <summary>
+  ''' Inputs are open only while idle. Start/Stop, Write Tag and Read need the reader, and nothing
+  ''' is clicked while a write is pending. A run starts only from a valid tag initialization page.
+  ''' </summary>
+  Private Sub UpdateControls()
+
+    Dim isIdle As Boolean = _runMode = RunModes.Idle
+
+    Me.txtItemNumber.Enabled = isIdle
+    Me.txtComment.Enabled = isIdle
+    Me.txtQuantity.Enabled = isIdle
+    Me.chkTagRewriteMode.Enabled = isIdle
+    Me.btnTagInitStartStop.Enabled = IsRunning AndAlso Not _active AndAlso
+      (_runMode = RunModes.TagInitialization OrElse (isIdle AndAlso _formValidator.IsFormValid(Me.tbpTagInitializing)))
+    Me.btnWriteTag.Enabled = IsRunning AndAlso Not _active AndAlso _runMode = RunModes.TagInitialization
+    Me.btnReadTagsStartStop.Enabled = IsRunning AndAlso _runMode <> RunModes.TagInitialization
+    Me.btnOptions.Enabled = Not _active
+
+  End Sub
+
+  Private Sub validator_ControlValidated(ByVal Ctrl As Control, ByVal isValid As Boolean)
+    UpdateControls()
   End Sub
 
 #End Region

@@ -39,11 +39,11 @@ Partial Public Class frmMain
             App.Configuration.AdminPasswordHash = My.Settings.AdminPasswordHash
 
             Dim csb As New SqlConnectionStringBuilder(My.Settings.ConnectionString)
-            App.Configuration.Server = csb.DataSource
-            App.Configuration.Database = csb.InitialCatalog
-            App.Configuration.Username = csb.UserID
-            App.Configuration.Password = csb.Password
-            App.Configuration.IntegratedSecurity = csb.IntegratedSecurity
+            App.Configuration.SqlServer = csb.DataSource
+            App.Configuration.SqlDatabase = csb.InitialCatalog
+            App.Configuration.SqlUserId = csb.UserID
+            App.Configuration.SqlPassword = csb.Password
+            App.Configuration.SqlIntegratedSecurity = csb.IntegratedSecurity
 
             App.Configuration.MySettingsUpgraded = True
             Dim bt As Boolean = App.Configuration.Write()
@@ -83,7 +83,7 @@ Partial Public Class frmMain
         Try
 
             If f.ShowDialog() = DialogResult.OK Then
-                If CryptoUtils.Md5Hash(f.Password) = PasswordHash Then
+                If Security.EncryptStringMD5(f.Password) = PasswordHash Then
                     retval = True
                 Else
                     MessageBox.Show( _

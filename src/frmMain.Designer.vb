@@ -58,6 +58,7 @@ Partial Class frmMain
     Friend WithEvents lblItemNumDescription As Label
     Friend WithEvents lblReadTagCount As Label
     Friend WithEvents Label4 As Label
+    Friend WithEvents pbRead As System.Windows.Forms.ProgressBar
 
     Private Const ItemNumberPattern As String = "^[A-Z][0-9]{7,12}$"
     Private Const TagIdPattern As String = "^[A-Z][0-9]{7,12}$"
@@ -66,7 +67,7 @@ Partial Class frmMain
     Private Const PrefixedTagPattern As String = "^[0-9]{2}[WXTP][0-9]{7,12}$"
 
     Private _formValidator As RenleTro.Windows.Forms.FormValidator
-    Private _readerControl As M5eControl
+    Private _readerControl As RenleTro.RFID.ThingMagic.M5eControl
     Private _hostControl As RenleTro.CabineTRACK.Lordezo.HostControl
     Private _runMode As frmMain.RunModes
     Private _active As Boolean

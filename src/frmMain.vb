@@ -2,9 +2,9 @@
 
 Imports System.Data.SqlClient
 Imports System.Text.RegularExpressions
-Imports NorthernApex.ThingMagic.Readers
-Imports NorthernApex.RFID.EPCglobal
-Imports NorthernApex.Windows.Forms
+Imports RenleTro.RFID.ThingMagic
+Imports RenleTro.RFID.EPCglobal
+Imports RenleTro.Windows.Forms
 Imports Singletons
 
 #End Region
@@ -22,13 +22,10 @@ Partial Public Class frmMain
 
         MyBase.OnLoad(e)
 
-        ApplyCultureToControl(Me)
-        TraceAllPropertyValues(Me)
+        UpgradeMySettings()
+        RestoreWindowState()
 
         Text &= " (Rev. " & My.Application.Info.Version.ToString
-
-        InitializeLogging()
-        SetLogger(CreateLogger(NorthernApex.Logger.LogLevel.Info))
 
 #Region " Entity Validation "
 
@@ -37,62 +34,58 @@ Partial Public Class frmMain
 
         With _formValidator
 
-            .AddValidator(txtItemNum, Nothing, AddressOf ValidateItemNum, True)
+            .AddValidator(txtItemNumber, Nothing, AddressOf ValidateItemNum, True)
             .AddValidator(txtComment, Nothing, "Comment", False)
-            .AddValidator(txtQty, 1, 1000, 1, True, False)
+            .AddValidator(txtQuantity, 1, 1000, 1, True, False)
 
         End With
 
 #End Region
 
-        txtActiveTag.Text = Nothing
-        txtQtyInRange.Text = Nothing
-        txtStatus.Text = Nothing
-        txtLastTag.Text = Nothing
-        txtTagsWritten.Text = Nothing
-        txtItemDescription.Text = Nothing
+        lblNextTagIdValue.Text = Nothing
+        lblReadTagCount.Text = Nothing
+        lblResultValue.Text = Nothing
+        lblLastTagIdValue.Text = Nothing
+        lblCountStatus.Text = Nothing
+        lblItemNumDescription.Text = Nothing
 
-        LoadDropDownValues()
         RefreshReaderStatus()
         RefreshHostStatus()
 
         _runMode = RunModes.Idle
 
-        InitializeDatabase()
-        LoadLookupTables()
-        StartBackgroundTasks()
-
         '********************** SHIFT
-        _shiftManager = New ShiftManager(App.Configuration.Server, App.Configuration.Database, App.Configuration.DBType)
-        AddHandler _shiftManager.OnShiftChange, AddressOf OnShiftChange
+        _shiftManager = New ShiftManager(App.Configuration.Shift1StartTime, App.Configuration.Shift2StartTime, App.Configuration.Shift3StartTime)
+        AddHandler _shiftManager.OnShiftChange, AddressOf shiftChange
         ' TagManager takes the shift manager, so that manager must be built first.
         _tagManager = New TagManager(_shiftManager)
         UpdateStatusLabel()
         '********************* END SHIFT
 
-        tmrIdle.Interval = 500
+        tmrInventoryColorUpdate.Interval = 500
+        tmrInventoryColorUpdate.Start()
 
-        'INIT primewood control
-        _hostControl = New NorthernApex.CabineTRACK.Primewood.HostControl(App.Configuration.HostAddress, App.Configuration.HostPort, ConnectionStrings.GetConnectionString())
+        'INIT host control
+        _hostControl = New RenleTro.CabineTRACK.Lordezo.HostControl(App.Configuration.HostIpAddress, App.Configuration.HostPort, ConnectionStrings.GetConnectionString())
         ' Handlers are attached before InitPorts so the first status changes are not missed.
-        AddHandler _hostControl.ConnectionStatusChanged, AddressOf HostControl_ConnectionStatusChanged
-        AddHandler _hostControl.TagObservationSent, AddressOf TagObservationSent
-        AddHandler _hostControl.TagObservationStored, AddressOf TagObservationStored
+        AddHandler _hostControl.ConnectionStatusChanged, AddressOf hostConnectionStatusChanged
+        AddHandler _hostControl.TagObservationSent, AddressOf tagObservationAdded
+        AddHandler _hostControl.TagObservationStored, AddressOf tagObservationStored
         _hostControl.InitPorts()
         _hostControl.SetModes(True, True, True)
 
         'INIT Reader
         _readerControl = New M5eControl()
-        AddHandler _readerControl.ConnectionStatusChanged, AddressOf Control_ConnectionStatusChange
-        AddHandler _readerControl.ReaderInformationChange, AddressOf Control_ReaderInformationChange
-        AddHandler _readerControl.StatusChange, AddressOf Control_StatusChange
-        AddHandler _readerControl.RFIDTagsRead, AddressOf ReadHandler_TagsInRange
-        AddHandler _readerControl.TagWriteResponse, AddressOf WriteHandler_TagWritten
+        AddHandler _readerControl.ConnectionStatusChanged, AddressOf M5EConnStatusChanged
+        AddHandler _readerControl.ReaderInformationChange, AddressOf M5eReaderInformationChanged
+        AddHandler _readerControl.StatusChange, AddressOf M5EStatusChange
+        AddHandler _readerControl.RFIDTagsRead, AddressOf RFIDTagRead
+        AddHandler _readerControl.TagWriteResponse, AddressOf tagWriteResponse
 
         ' Reader settings are applied before InitPorts opens the ports.
-        _readerControl.MaxPowerLevel = App.Configuration.MaxReadPower
-        _readerControl.Antennas = CType(App.Configuration.Antennas, NorthernApex.RFID.ThingMagic.Antennas)
-        _readerControl.RegionID = App.Configuration.RegionID
+        _readerControl.MaxPowerLevel = App.Configuration.ReadPower
+        _readerControl.Antennas = CType(App.Configuration.AntennaPort, RenleTro.RFID.ThingMagic.Antennas)
+        _readerControl.RegionID = App.Configuration.ReaderRegion
 
         _readerControl.InitPorts()
 
@@ -109,9 +102,9 @@ Partial Public Class frmMain
 
             Select Case _runMode
                 Case RunModes.TagInitialization
-                    tabMain.SelectedTab = tabInitialize
+                    tbcModes.SelectedTab = tbpTagInitializing
                 Case RunModes.ReadTags
-                    tabMain.SelectedTab = tabReadTags
+                    tbcModes.SelectedTab = tbpReadTags
                 Case RunModes.Idle
             End Select
 
@@ -138,13 +131,13 @@ Partial Public Class frmMain
 
         If _hostControl IsNot Nothing Then
             _hostControl.SetModes(False, False, False)
-            RemoveHandler _hostControl.TagObservationSent, AddressOf TagObservationSent
-            RemoveHandler _hostControl.TagObservationStored, AddressOf TagObservationStored
+            RemoveHandler _hostControl.TagObservationSent, AddressOf tagObservationAdded
+            RemoveHandler _hostControl.TagObservationStored, AddressOf tagObservationStored
             Dim disconnected As Boolean = _hostControl.Disconnect(5000)
-            RemoveHandler _hostControl.ConnectionStatusChanged, AddressOf HostControl_ConnectionStatusChanged
+            RemoveHandler _hostControl.ConnectionStatusChanged, AddressOf hostConnectionStatusChanged
         End If
 
-        SaveSettingsFromControl(Me)
+        SaveWindowState()
 
     End Sub
 
@@ -168,7 +161,7 @@ Partial Public Class frmMain
 
 #Region " Event Handlers "
 
-    Private Sub OnTabSelecting(ByVal sender As Object, ByVal e As TabControlCancelEventArgs)
+    Private Sub OnTabSelecting(ByVal sender As Object, ByVal e As TabControlCancelEventArgs) Handles tbcModes.Selecting
 
         If _runMode <> RunModes.Idle Then
             e.Cancel = True
@@ -176,28 +169,28 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub OnTabSelected(ByVal sender As Object, ByVal e As TabControlEventArgs)
+    Private Sub OnTabSelected(ByVal sender As Object, ByVal e As TabControlEventArgs) Handles tbcModes.Selected
 
         ' Entering this tab clears the inputs and the filter, so a new run starts from empty
         ' fields.
-        If e.TabPage Is tabInitialize Then
-            txtItemNum.Text = Nothing
-            txtItemDescription.Text = Nothing
-            txtQty.Text = Nothing
-            chkFilter.Checked = False
+        If e.TabPage Is tbpTagInitializing Then
+            txtItemNumber.Text = Nothing
+            lblItemNumDescription.Text = Nothing
+            txtQuantity.Text = Nothing
+            chkTagRewriteMode.Checked = False
         End If
 
     End Sub
 
     ''' <summary>
-    ''' The filter password is asked again on every activation while the box is checked. A wrong
-    ''' answer unchecks the box and disables the filter.
+    ''' Ticking the rewrite box asks for the password. A wrong answer unchecks the box and disables
+    ''' the filter.
     ''' </summary>
-    Private Sub OnActivated(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnActivated(ByVal sender As Object, ByVal e As EventArgs) Handles chkTagRewriteMode.CheckedChanged
 
-        If chkFilter.Checked Then
-            If Not CheckPassword(App.Configuration.FilterPassword) Then
-                chkFilter.Checked = False
+        If chkTagRewriteMode.Checked Then
+            If Not CheckPassword(App.Configuration.AdminPasswordHash) Then
+                chkTagRewriteMode.Checked = False
                 Return
             End If
             _isFilterEnabled = True
@@ -209,11 +202,10 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' The timer fires every 500 ms. Nothing happens while the reader is disconnected. In idle mode
-    ''' each tick tries to start initialization, and during initialization each tick begins another
-    ''' read cycle.
+    ''' Start/Stop of tag initialization. Nothing happens while the reader is disconnected. In idle
+    ''' mode a click tries to start initialization, and during initialization a click ends the run.
     ''' </summary>
-    Private Sub OnIdleTick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnIdleTick(ByVal sender As Object, ByVal e As EventArgs) Handles btnTagInitStartStop.Click
 
         If IsRunning Then
             Select Case _runMode
@@ -222,7 +214,7 @@ Partial Public Class frmMain
                 Case RunModes.TagInitialization
                     BeginReadCycle(True)
                 Case RunModes.ReadTags
-                    btnStopReading.Enabled = True
+                    btnReadTagsStartStop.Enabled = True
             End Select
         End If
 
@@ -231,7 +223,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' A new tag is taken only when no tag is active, so a tag in progress is never replaced.
     ''' </summary>
-    Private Sub OnPendingTagCheck(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnPendingTagCheck(ByVal sender As Object, ByVal e As EventArgs) Handles btnWriteTag.Click
 
         If _readerControl IsNot Nothing Then
             If _runMode = RunModes.TagInitialization AndAlso Not _active Then
@@ -249,7 +241,7 @@ Partial Public Class frmMain
 
         ' The description is cleared first so that a failed lookup never leaves a stale
         ' description.
-        txtItemDescription.Text = Nothing
+        lblItemNumDescription.Text = Nothing
 
         Dim valid As Boolean
 
@@ -258,14 +250,14 @@ Partial Public Class frmMain
             valid = True
         Else
             Dim itemNum As String = Ctrl.Text.Trim
-            Dim item As NorthernApex.CabineTRACK.Primewood.RFIDItemBaseRecord = Nothing
+            Dim item As RenleTro.CabineTRACK.Lordezo.RFIDItemBaseRecord = Nothing
 
             If Regex.IsMatch(itemNum, "^[A-Za-z0-9\-]+$") Then
                 ' In offline mode any number made of letters, digits and hyphens is accepted
                 ' without a host lookup.
                 If Not App.Configuration.OfflineMode Then
                     If _hostControl.LookupItem(itemNum, item, False, DateTime.MinValue) Then
-                        txtItemDescription.Text = item.Description
+                        lblItemNumDescription.Text = item.Description
                         valid = True
                     Else
                         valid = False
@@ -292,15 +284,15 @@ Partial Public Class frmMain
 
             ' Item number and comment are captured on every idle tick, even when the quantity
             ' check below fails.
-            _tagManager.SetItemNumber(txtItemNum.Text)
+            _tagManager.SetItemNumber(txtItemNumber.Text)
             _comment = txtComment.Text
 
             ' For example, "0", "abc" or an empty field keep the form idle, while " 12 " starts a
             ' run of 12.
-            If Integer.TryParse(txtQty.Text.Trim, _itemCount) AndAlso _itemCount >= 1 Then
+            If Integer.TryParse(txtQuantity.Text.Trim, _itemCount) AndAlso _itemCount >= 1 Then
                 _attemptCount = 0
-                ResetProgress()
-                App.Configuration.LastItemNumber = txtItemNum.Text
+                DisplayNextTag()
+                App.Configuration.LastItemNumber = txtItemNumber.Text
                 ' The run mode is set before reading starts, so tag events see TagInitialization.
                 SetRunMode(RunModes.TagInitialization)
                 _readerControl.StartReading()

@@ -1,7 +1,7 @@
 Option Compare Text
 Option Strict On
 Imports RenleTro
-Imports RenleTro.CabineTRACK.AWC
+Imports RenleTro.CabineTRACK.CALVENEX
 Imports RenleTro.RFID
 Imports RenleTro.CabineTRACK
 Imports RenleTro.Windows.Forms
@@ -27,7 +27,7 @@ Partial Public Class frmOptions
         HighlightTabButton(btnGeneral)
         ShowTabForButton(btnGeneral)
 
-        cmdSelectedDevice.Items.Clear()
+        cboRG900SerialNumber.Items.Clear()
 
         Dim codes As List(Of FTDI.FTDI.DeviceInfo)
         Dim sts As FTDI.FTDI.StatusCode
@@ -39,7 +39,7 @@ Partial Public Class frmOptions
                 ' Only Ft232H readers are listed. Each Add result becomes the SelectedIndex, so
                 ' the last matching device ends up selected.
                 If devinfo.ID = FTDI.FTDI.DeviceType.Ft232H Then
-                    cmdSelectedDevice.SelectedIndex = cmdSelectedDevice.Items.Add(devinfo.SerialNumber)
+                    cboRG900SerialNumber.SelectedIndex = cboRG900SerialNumber.Items.Add(devinfo.SerialNumber)
                 End If
             Next
         End If
@@ -55,12 +55,12 @@ Partial Public Class frmOptions
             End If
         Next
 
-        cboFilter.Items.Clear()
+        cboFilterValue.Items.Clear()
         For Each code As FilterValues In [Enum].GetValues(GetType(FilterValues))
 
             If Not code.ToString().Equals("-") Then
                 Dim idx As Int32
-                idx = cboFilter.Items.Add(code)
+                idx = cboFilterValue.Items.Add(code)
             End If
         Next
 
@@ -70,14 +70,14 @@ Partial Public Class frmOptions
         LoadSettings()
     End Sub
 
-    Private Sub ValidateConfiguration(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ValidateConfiguration(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetNewPassword.Click
         ' The stored password is a hash, so the entered text is hashed before the comparison. The
         ' fields are cleared only after a successful change.
-        If HashPassword(txtCurrentPassword.Text) = App.Configuration.Password Then
+        If Security.EncryptStringMD5(txtCurrentPassword.Text) = App.Configuration.AdminPasswordHash Then
             If txtNewPassword1.Text = txtNewPassword2.Text Then
                 ' The new password is written to the configuration right away, so a later Cancel
                 ' does not undo it.
-                App.Configuration.Password = HashPassword(txtNewPassword1.Text)
+                App.Configuration.AdminPasswordHash = Security.EncryptStringMD5(txtNewPassword1.Text)
                 Dim saved As Boolean = App.Configuration.Write()
                 txtCurrentPassword.Text = Nothing
                 txtNewPassword1.Text = Nothing
@@ -93,12 +93,12 @@ Partial Public Class frmOptions
     Private Sub OnSqlTestClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSQLTest.Click
         ' Login fields are locked while the test runs so the connection string cannot change
         ' mid-test.
-        grpSQLLogin.Enabled = False
+        GroupBox4.Enabled = False
         RunScript(BuildConnectionString())
-        grpSQLLogin.Enabled = True
+        GroupBox4.Enabled = True
     End Sub
 
-    Private Sub OnOkClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnOkClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         ' The dialog stays open, with nothing saved, unless all values are loaded.
         If AllValuesLoaded() Then
             SaveSettings()
@@ -106,7 +106,23 @@ Partial Public Class frmOptions
         End If
     End Sub
 
-    Private Sub OnCancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnCancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         DialogResult = System.Windows.Forms.DialogResult.Cancel
     End Sub
+
+    ''' <summary>
+    ''' Every rule of the validator passes and the process code and filter value lists have a
+    ''' selection, which SaveSettings needs.
+    ''' </summary>
+    Private Function AllValuesLoaded() As Boolean
+        Return _validator.IsFormValid(Me) AndAlso cboProcessCode.SelectedIndex >= 0 AndAlso cboFilterValue.SelectedIndex >= 0
+    End Function
+
+    ''' <summary>
+    ''' Lists the attached FTDI devices; True when the list could be read.
+    ''' </summary>
+    Private Function ListDevices(ByRef codes As List(Of FTDI.FTDI.DeviceInfo), ByRef sts As FTDI.FTDI.StatusCode) As Boolean
+        sts = New FTDI.FTDI().GetDeviceList(codes)
+        Return sts = FTDI.FTDI.StatusCode.StOk
+    End Function
 End Class

@@ -17,48 +17,52 @@ Partial Public Class frmOptions
   End Sub
 
   Private Sub LoadSettings()
-    _validator.setupTextBoxEventHandlers(stationNameBox, App.Configuration.StationName)
+    _validator.setupTextBoxEventHandlers(txtStationName, App.Configuration.StationName)
 
-    hostIpAddressBox.Text = App.Configuration.HostIpAddress
+    txtHostIPAdrs.Text = App.Configuration.HostIpAddress
 
-    defaultSawCheck.Checked = App.Configuration.DefaultSaw
+    chkUseSimpleItemNumValidation.Checked = App.Configuration.OfflineMode
 
     ' The saved value is used directly as an index, so one outside the list's items throws
     ' ArgumentOutOfRangeException.
-    filterValueCombo.SelectedIndex = App.Configuration.FilterValue
+    cboFilterValue.SelectedIndex = App.Configuration.FilterValue
 
     ' IndexOfValue gives -1 when the saved code is not in mProcCodes, which leaves the combo with
     ' no selection.
-    defaultProcessCodeCombo.SelectedIndex = mProcCodes.IndexOfValue(CType(App.Configuration.DefaultProcessCode, ProcessCodes))
+    cboProcessCode.SelectedIndex = mProcCodes.IndexOfValue(CType(App.Configuration.DefaultProcessCode, ProcessCodes))
 
-    _validator.setupRangeEventHandlers(mfrCodeBox, App.Configuration.MfrCode,
+    _validator.setupRangeEventHandlers(txtMfrCode, App.Configuration.MfrCode,
      CUInt(ResourceBlob.ReadInt32(5144)), CUInt(ResourceBlob.ReadInt32(5148)), ResourceBlob.ReadInt32(5152) <> 0, ResourceBlob.ReadInt32(5156) <> 0)
 
-    _validator.setupRangeEventHandlers(plantCodeBox, App.Configuration.PlantCode,
+    _validator.setupRangeEventHandlers(txtPlantCode, App.Configuration.PlantCode,
      CUInt(ResourceBlob.ReadInt32(5160)), CUInt(ResourceBlob.ReadInt32(5164)), ResourceBlob.ReadInt32(5168) <> 0, ResourceBlob.ReadInt32(5172) <> 0)
 
-    _validator.setupRangeEventHandlers(stationIdBox, App.Configuration.StationId,
+    _validator.setupRangeEventHandlers(txtStationId, App.Configuration.StationId,
      CUInt(ResourceBlob.ReadInt32(5176)), CUInt(ResourceBlob.ReadInt32(5180)), ResourceBlob.ReadInt32(5184) <> 0, ResourceBlob.ReadInt32(5188) <> 0)
 
     ' The stored time of day is added to today's midnight, so 06:30 becomes today at 06:30.
-    shift1StartTimePicker2.Value = DateTime.Now.Date.Add(App.Configuration.Shift1StartTime)
+    dtpShift1StartTime.Value = DateTime.Now.Date.Add(App.Configuration.Shift1StartTime)
 
-    shift2StartTimePicker2.Value = DateTime.Now.Date.Add(App.Configuration.Shift2StartTime)
+    dtpShift2StartTime.Value = DateTime.Now.Date.Add(App.Configuration.Shift2StartTime)
 
-    shift3StartTimePicker2.Value = DateTime.Now.Date.Add(App.Configuration.Shift3StartTime)
+    dtpShift3StartTime.Value = DateTime.Now.Date.Add(App.Configuration.Shift3StartTime)
 
     ' FindStringExact gives -1 when the saved serial is not among the listed readers, so nothing
     ' is selected.
-    rg900SerialNumberCombo.SelectedIndex = rg900SerialNumberCombo.FindStringExact(App.Configuration.RG900SerialNumber)
+    cboRG900SerialNumber.SelectedIndex = cboRG900SerialNumber.FindStringExact(App.Configuration.ReaderPort)
 
-    _validator.setupDoubleRangeEventHandlers(rg900PowerBox, App.Configuration.RG900Power,
+    _validator.setupDoubleRangeEventHandlers(txtRG900Power, App.Configuration.ReaderPower,
      ResourceBlob.ReadDouble(5192), ResourceBlob.ReadDouble(5200), ResourceBlob.ReadInt32(5208), ResourceBlob.ReadInt32(5212) <> 0, ResourceBlob.ReadInt32(5216) <> 0)
 
-    _validator.setupEmailEventHandlers(fromAddressBox, App.Configuration.FromAddress)
+    _validator.setupEmailEventHandlers(txtFromAddress, App.Configuration.FromAddress)
 
-    _validator.setupEmailEventHandlers(toAddressBox, App.Configuration.ToAddress)
+    _validator.setupEmailEventHandlers(txtToAddress, App.Configuration.ToAddress)
 
-    enableEmailNotificationsCheck.Checked = (If(App.Configuration.EnableEmailNotifications, 1, 0) = ResourceBlob.ReadInt32(5220))
+    chkEnableEmailNotifications.Checked = (If(App.Configuration.EnableEmailNotifications, 1, 0) = ResourceBlob.ReadInt32(5220))
+
+    txtHostSQLDataSource.Text = App.Configuration.SqlServer
+    txtHostSqlInitialCatalog.Text = App.Configuration.SqlDatabase
+    cbHostUseSQLLogin.Checked = Not App.Configuration.SqlIntegratedSecurity
 
     _lastResult = BuildConnectionString()
   End Sub

@@ -11,48 +11,48 @@ Partial Class frmOptions
 #Region " Configuration Actions "
 
     Private Sub SaveSettings()
-        App.Configuration.PlantCode = Me.plantCodeBox.Text
-        App.Configuration.MfrCode = Me.mfrCodeBox.Text
-        App.Configuration.EnableEmailNotifications = Me.enableEmailNotificationsCheck.Checked
+        App.Configuration.PlantCode = Me.txtPlantCode.Text
+        App.Configuration.MfrCode = Me.txtMfrCode.Text
+        App.Configuration.EnableEmailNotifications = Me.chkEnableEmailNotifications.Checked
 
         ' mProcCodes is keyed by combo position. With no selection the index is -1, and the lookup
         ' throws.
-        App.Configuration.ProcessCode = CByte(mProcCodes(Me.processCodeCombo.SelectedIndex))
-        App.Configuration.FilterValue = CByte(Me.filterValueCombo.SelectedIndex)
+        App.Configuration.DefaultProcessCode = CByte(mProcCodes(Me.cboProcessCode.SelectedIndex))
+        App.Configuration.FilterValue = CByte(Me.cboFilterValue.SelectedIndex)
 
         ' CInt and IPAddress.Parse throw on bad text. Values assigned before the failure stay
         ' changed, and Save is never reached.
-        App.Configuration.StationId = CInt(Me.stationIdBox.Text)
-        App.Configuration.RfidPower = CInt(Me.rg900PowerBox.Text)
+        App.Configuration.StationId = CInt(Me.txtStationId.Text)
+        App.Configuration.ReaderPower = CInt(Me.txtRG900Power.Text)
 
         ' Only the time of day is kept, without seconds.
-        Dim _dtValue As Date = Me.shift1StartTimePicker2.Value
-        App.Configuration.Shift1Start = ToTimeSpanOfDay(_dtValue.TimeOfDay)
+        Dim _dtValue As Date = Me.dtpShift1StartTime.Value
+        App.Configuration.Shift1StartTime = ToTimeSpanOfDay(_dtValue.TimeOfDay)
 
-        _dtValue = Me.shift2StartTimePicker2.Value
-        App.Configuration.Shift2Start = ToTimeSpanOfDay(_dtValue.TimeOfDay)
+        _dtValue = Me.dtpShift2StartTime.Value
+        App.Configuration.Shift2StartTime = ToTimeSpanOfDay(_dtValue.TimeOfDay)
 
-        _dtValue = Me.shift3StartTimePicker2.Value
-        App.Configuration.Shift3Start = ToTimeSpanOfDay(_dtValue.TimeOfDay)
+        _dtValue = Me.dtpShift3StartTime.Value
+        App.Configuration.Shift3StartTime = ToTimeSpanOfDay(_dtValue.TimeOfDay)
 
-        App.Configuration.RfidSerialNumber = Me.rg900SerialNumberCombo.SelectedItem
-        App.Configuration.HostIpAddress = Net.IPAddress.Parse(Me.hostIpAddressBox.Text)
+        App.Configuration.ReaderPort = Me.cboRG900SerialNumber.SelectedItem
+        App.Configuration.HostIpAddress = Net.IPAddress.Parse(Me.txtHostIPAdrs.Text).ToString()
 
-        App.Configuration.SqlServer = Me.sqlServerBox.Text
-        App.Configuration.SqlDatabase = Me.databaseNameBox.Text
+        App.Configuration.SqlServer = Me.txtHostSQLDataSource.Text
+        App.Configuration.SqlDatabase = Me.txtHostSqlInitialCatalog.Text
 
-        App.Configuration.SqlIntegratedSecurity = (Me.sqlLoginCheck.Checked = False)
+        App.Configuration.SqlIntegratedSecurity = (Me.cbHostUseSQLLogin.Checked = False)
 
-        If Me.sqlLoginCheck.Checked Then
-            App.Configuration.SqlUserId = Me.sqlUserIdBox.Text
-            App.Configuration.SqlPassword = Me.sqlPasswordBox.Text
+        If Me.cbHostUseSQLLogin.Checked Then
+            App.Configuration.SqlUserId = Me.txtHostSQLUser.Text
+            App.Configuration.SqlPassword = Me.txtHostSQLPassword.Text
         Else
             ' Credentials are cleared under integrated security so that old ones are not saved.
             App.Configuration.SqlUserId = ""
             App.Configuration.SqlPassword = ""
         End If
 
-        App.Configuration.Save()
+        App.Configuration.Write()
 
     End Sub
 
@@ -60,20 +60,20 @@ Partial Class frmOptions
 
 #Region " Reset Options Requirement "
 
-    Private Sub OnConnectionModeChanged(sender As Object, e As EventArgs)
+    Private Sub OnConnectionModeChanged(sender As Object, e As EventArgs) Handles cbHostUseSQLLogin.CheckedChanged
 
-        Me.sqlLoginPanel.Enabled = Me.sqlLoginCheck.Checked
+        Me.pnlHostSQLLogin.Enabled = Me.cbHostUseSQLLogin.Checked
 
         ' Login fields are checked only while SQL login is selected.
-        If Me.sqlLoginCheck.Checked Then
+        If Me.cbHostUseSQLLogin.Checked Then
 
-            Call _validator.AddControl(Me.sqlUserIdBox, App.Configuration.SqlUserId)
-            Call _validator.AddControl(Me.sqlPasswordBox, App.Configuration.SqlPassword)
+            Call _validator.AddControl(Me.txtHostSQLUser, App.Configuration.SqlUserId)
+            Call _validator.AddControl(Me.txtHostSQLPassword, App.Configuration.SqlPassword)
 
         Else
 
-            Call _validator.RemoveControl(Me.sqlUserIdBox)
-            Call _validator.RemoveControl(Me.sqlPasswordBox)
+            Call _validator.RemoveControl(Me.txtHostSQLUser)
+            Call _validator.RemoveControl(Me.txtHostSQLPassword)
 
         End If
 
@@ -92,19 +92,19 @@ Partial Class frmOptions
         ' The connection timeout is in seconds.
         builder.ConnectTimeout = 15
 
-        builder.DataSource = Me.sqlServerBox.Text
+        builder.DataSource = Me.txtHostSQLDataSource.Text
 
-        builder.InitialCatalog = Me.databaseNameBox.Text
+        builder.InitialCatalog = Me.txtHostSqlInitialCatalog.Text
 
-        If Not Me.sqlLoginCheck.Checked Then
+        If Not Me.cbHostUseSQLLogin.Checked Then
 
             builder.IntegratedSecurity = True
 
         Else
 
             builder.IntegratedSecurity = False
-            builder.UserID = Me.sqlUserIdBox.Text
-            builder.Password = Me.sqlPasswordBox.Text
+            builder.UserID = Me.txtHostSQLUser.Text
+            builder.Password = Me.txtHostSQLPassword.Text
 
         End If
 
@@ -157,7 +157,7 @@ Partial Class frmOptions
             ' The tab page name is "_button" plus the button name without its first three
             ' characters, so "btnDatabase" maps to "_buttonDatabase". Names shorter than three
             ' characters throw here.
-            Dim _tabPage As TabPage = TryCast(FindControlRecursive(Me.optionsTabControl2, String.Concat("_button", uiButton.Name.Substring(3))), TabPage)
+            Dim _tabPage As TabPage = TryCast(FindControlRecursive(Me.tbcOptions, String.Concat("_button", uiButton.Name.Substring(3))), TabPage)
 
             Call ShowTab(_tabPage, uiButton)
 
@@ -172,19 +172,19 @@ Partial Class frmOptions
             ' Reselecting the active tab does nothing, so the label keeps its current text.
             If Not tabPage.Equals(_activeTabPage) Then
 
-                Me.optionsTabControl2.SelectedTab = tabPage
+                Me.tbcOptions.SelectedTab = tabPage
 
                 _activeTabPage = tabPage
 
-                If uiButton Is Nothing Then uiButton = FindTabButton(Me.menuLayoutPanel2, GetTabTitle(tabPage))
+                If uiButton Is Nothing Then uiButton = FindTabButton(Me.tlpMenu, GetTabTitle(tabPage))
 
                 If uiButton IsNot Nothing Then
 
-                    Me.optionNameLabel2.Text = String.Concat(uiButton.Text, "_selected")
+                    Me.lblOptionName.Text = String.Concat(uiButton.Text, "_selected")
 
                 Else
 
-                    Me.optionNameLabel2.Text = "not_resolved_selected"
+                    Me.lblOptionName.Text = "not_resolved_selected"
 
                 End If
 
@@ -239,8 +239,8 @@ Partial Class frmOptions
 
     Private Function GetTabTitle(ByVal tabPage As TabPage) As String
 
-        ' This uses the same mapping as ShowTabForButton, but from the tab page name.
-        Return String.Concat("_button", tabPage.Name.Substring(3))
+        ' This reverses the mapping of ShowTabForButton: "_buttonDatabase" gives "btnDatabase".
+        Return String.Concat("btn", tabPage.Name.Substring(7))
 
     End Function
 
@@ -248,7 +248,7 @@ Partial Class frmOptions
 
 #Region " Menu Button Actions "
 
-    Private Sub OnTabButtonClick(ByVal sender As Object, e As EventArgs)
+    Private Sub OnTabButtonClick(ByVal sender As Object, e As EventArgs) Handles btnGeneral.Click, btnDatabase.Click, btnSecurity.Click, btnRG900RFID.Click, btnShifts.Click, btnTagData.Click
 
         Dim _button As Button = TryCast(sender, Button)
 
@@ -258,9 +258,9 @@ Partial Class frmOptions
 
     Private Sub HighlightTabButton(ByVal selectedButton As Button)
 
-        ' Every control in menuLayoutPanel2 must be a Button, or this loop throws. All buttons are
+        ' Every control in tlpMenu must be a Button, or this loop throws. All buttons are
         ' reset first, so at most one stays highlighted.
-        For Each _tabBtn As Button In Me.menuLayoutPanel2.Controls
+        For Each _tabBtn As Button In Me.tlpMenu.Controls
 
             _tabBtn.BackColor = SystemColors.Control
 

@@ -1,6 +1,5 @@
 Imports Westwind.Utilities
 Imports RenleTro.CabineTRACK.Lordezo
-Imports RenleTro.Networking.Common
 Imports RenleTro.Windows.Forms
 Imports RenleTro.CabineTRACK.CALVENEX
 Imports RenleTro.RFID.ThingMagic
@@ -43,8 +42,8 @@ Partial Public Class frmOptions
     Private _activeTabPage As System.Windows.Forms.TabPage = Nothing
     ''' <summary>
     ''' This value from My.Settings lasts only until the constructor runs, which replaces it with
-    ''' the ViewOnly argument. After construction the flag follows the caller, not the test-mode
-    ''' setting.
+    ''' the opposite of the ViewOnly argument. After construction the flag follows the caller, not
+    ''' the test-mode setting.
     ''' </summary>
     Private _enabledFlag As Boolean = My.Settings.boolTestMode
     Private _validator As FormValidator
@@ -66,12 +65,7 @@ Partial Public Class frmOptions
 
         ' Add any initialization after the InitializeComponent() call.
         mReaderCtrl = ReaderCtrl
-        _enabledFlag = ViewOnly
-        ' The stored e-mail notification setting is applied to the checkbox here, after the
-        ' designer has built it. Loading the settings must stay below InitializeComponent.
-        LoadCheckBoxSetting(chkEnableEmailNotifications, My.Settings.boolEnableEmailNotifications)
-        LoadComboBoxSetting(cboProcessCode, Nothing)
-        LoadComboBoxSetting(cbHostUseSQLLogin, Nothing)
+        _enabledFlag = Not ViewOnly
 
     End Sub
 #End Region 'Constructors...

@@ -20,7 +20,7 @@ Module ConnectionStrings
     ''' built.
     ''' </summary>
     Friend Function GetConnectionString() As String
-        Return ConnectionStrings.GetConnectionString(CabineTRACK_Tag_Initializer.App.Configuration.SERVER, CabineTRACK_Tag_Initializer.App.Configuration.DATABASE, CabineTRACK_Tag_Initializer.App.Configuration.INTEGRATED_SECURITY, CabineTRACK_Tag_Initializer.App.Configuration.USERNAME, CabineTRACK_Tag_Initializer.App.Configuration.PASSWORD)
+        Return ConnectionStrings.GetConnectionString(CabineTRACK_Tag_Initializer.App.Configuration.SqlServer, CabineTRACK_Tag_Initializer.App.Configuration.SqlDatabase, CabineTRACK_Tag_Initializer.App.Configuration.SqlIntegratedSecurity, CabineTRACK_Tag_Initializer.App.Configuration.SqlUserId, CabineTRACK_Tag_Initializer.App.Configuration.SqlPassword)
     End Function
 
     Private Function GetConnectionString(ByVal server As String, ByVal database As String, ByVal integratedSecurity As Boolean, ByVal username As String, ByVal password As String) As String
