@@ -19,14 +19,12 @@ Namespace RenleTro.Windows.Forms
             Public Order As Integer
             Public Required As Boolean
             Public FocusOnError As Boolean
-            Public ErrorText As String
             Public Check As Func(Of Control, Boolean)
             Public OriginalBackColor As Color
         End Class
 
         Private Shared _instance As FormValidator
         Private ReadOnly _rules As New Dictionary(Of Control, Rule)
-        Private ReadOnly _errors As New ErrorProvider()
         Private _nextOrder As Integer
 
         Public Shared Function GetInstance() As FormValidator
@@ -40,45 +38,39 @@ Namespace RenleTro.Windows.Forms
         ' --- registration ---
 
         Public Sub AddValidator(ByVal ctrl As Control, ByVal errorText As String, ByVal check As ValidateControlDelegate, ByVal required As Boolean)
-            Register(ctrl, required, False, If(errorText, "Invalid value."),
-                     Function(c) check Is Nothing OrElse check(c))
+            Register(ctrl, required, False, Function(c) check Is Nothing OrElse check(c))
         End Sub
 
         ' Plain text: only required-ness is checked.
         Public Sub AddValidator(ByVal ctrl As Control, ByVal errorText As String, ByVal name As String, ByVal required As Boolean)
-            Register(ctrl, required, False, If(errorText, If(name, "This field") & " is required."), Nothing)
+            Register(ctrl, required, False, Nothing)
         End Sub
 
         ' Whole number from minValue to maxValue.
         Public Sub AddValidator(ByVal ctrl As Control, ByVal minValue As Integer, ByVal maxValue As Integer, ByVal defaultValue As Integer, ByVal required As Boolean, ByVal setDefault As Boolean)
             If setDefault Then ctrl.Text = defaultValue.ToString(CultureInfo.InvariantCulture)
-            Register(ctrl, required, False, String.Format("Enter a whole number from {0} to {1}.", minValue, maxValue),
-                     Function(c) InRange(c.Text, minValue, maxValue, 0))
+            Register(ctrl, required, False, Function(c) InRange(c.Text, minValue, maxValue, 0))
         End Sub
 
         Public Sub setupTextBoxEventHandlers(ByVal box As TextBox, ByVal value As String)
             box.Text = value
-            Register(box, True, True, "A value is required.", Nothing)
+            Register(box, True, True, Nothing)
         End Sub
 
         Public Sub setupRangeEventHandlers(ByVal box As TextBox, ByVal value As UInteger, ByVal minValue As UInteger, ByVal maxValue As UInteger, ByVal required As Boolean, ByVal focusOnError As Boolean)
             box.Text = value.ToString(CultureInfo.InvariantCulture)
-            Register(box, required, focusOnError, String.Format("Enter a whole number from {0} to {1}.", minValue, maxValue),
-                     Function(c) InRange(c.Text, minValue, maxValue, 0))
+            Register(box, required, focusOnError, Function(c) InRange(c.Text, minValue, maxValue, 0))
         End Sub
 
         Public Sub setupDoubleRangeEventHandlers(ByVal box As TextBox, ByVal value As Double, ByVal minValue As Double, ByVal maxValue As Double, ByVal decimals As Integer, ByVal required As Boolean, ByVal focusOnError As Boolean)
             box.Text = value.ToString("F" & Math.Max(decimals, 0), CultureInfo.InvariantCulture)
-            Register(box, required, focusOnError,
-                     String.Format(CultureInfo.InvariantCulture, "Enter a number from {0} to {1} with at most {2} decimals.", minValue, maxValue, decimals),
-                     Function(c) InRange(c.Text, minValue, maxValue, decimals))
+            Register(box, required, focusOnError, Function(c) InRange(c.Text, minValue, maxValue, decimals))
         End Sub
 
         ' Empty is allowed; otherwise a plain address (name@domain.tld).
         Public Sub setupEmailEventHandlers(ByVal box As TextBox, ByVal value As String)
             box.Text = value
-            Register(box, False, True, "Enter an e-mail address such as name@example.com.",
-                     Function(c) Regex.IsMatch(c.Text.Trim(), "^[^@\s]+@[^@\s]+\.[^@\s.]+$"))
+            Register(box, False, True, Function(c) Regex.IsMatch(c.Text.Trim(), "^[^@\s]+@[^@\s]+\.[^@\s.]+$"))
         End Sub
 
         Public Sub AddControl(ByVal box As TextBox, ByVal value As String)
@@ -93,7 +85,6 @@ Namespace RenleTro.Windows.Forms
             RemoveHandler ctrl.Validating, AddressOf OnValidating
             _rules.Remove(ctrl)
             ctrl.BackColor = rule.OriginalBackColor
-            _errors.SetError(ctrl, "")
         End Sub
 
         ' --- validation ---
@@ -118,7 +109,7 @@ Namespace RenleTro.Windows.Forms
             Return valid
         End Function
 
-        Private Sub Register(ByVal ctrl As Control, ByVal required As Boolean, ByVal focusOnError As Boolean, ByVal errorText As String, ByVal check As Func(Of Control, Boolean))
+        Private Sub Register(ByVal ctrl As Control, ByVal required As Boolean, ByVal focusOnError As Boolean, ByVal check As Func(Of Control, Boolean))
             If ctrl Is Nothing Then Throw New ArgumentNullException(NameOf(ctrl))
             Dim old As Rule = Nothing
             Dim original As Color = ctrl.BackColor
@@ -131,7 +122,7 @@ Namespace RenleTro.Windows.Forms
             _nextOrder += 1
             _rules(ctrl) = New Rule With {
                 .Order = _nextOrder, .Required = required, .FocusOnError = focusOnError,
-                .ErrorText = errorText, .Check = check, .OriginalBackColor = original}
+                .Check = check, .OriginalBackColor = original}
         End Sub
 
         Private Sub OnTextChanged(ByVal sender As Object, ByVal e As EventArgs)
@@ -152,15 +143,12 @@ Namespace RenleTro.Windows.Forms
         ' Runs the rule and marks the control; True when valid.
         Private Function Run(ByVal ctrl As Control, ByVal rule As Rule) As Boolean
             Dim valid As Boolean
-            Dim message As String = rule.ErrorText
             If String.IsNullOrWhiteSpace(ctrl.Text) Then
                 valid = Not rule.Required
-                If Not valid AndAlso rule.Check IsNot Nothing Then message = "A value is required."
             Else
                 valid = rule.Check Is Nothing OrElse rule.Check(ctrl)
             End If
             ctrl.BackColor = If(valid, rule.OriginalBackColor, Color.MistyRose)
-            _errors.SetError(ctrl, If(valid, "", message))
             Return valid
         End Function
 
