@@ -129,7 +129,7 @@ Public Module Security
 
     '''<summary>
     ''' Performs a one-way encryption of the PlainTextString parameter,
-    ''' using HMACSHA1 on the crypto text, keyed with the Salt.
+    ''' using HMACRIPEMD160 on the crypto text, keyed with the Salt.
     '''</summary>
     '''<param name="PlainTextString">The string to encrypt.</param>
     '''<param name="Salt">The arbitrary "salt" to use in the encryption.</param>
@@ -138,7 +138,7 @@ Public Module Security
     Public Function EncryptStringHMACRIPEMD160(ByVal PlainTextString As String, ByVal Salt As String) As String
         Dim HMACRIPEMDEncryptedString As String = Nothing
         Dim CipherTextBuffer() As Byte = Encoding.Unicode.GetBytes(PlainTextString)
-        Dim HMACRIPEMD160 As New HMACSHA1(Encoding.Unicode.GetBytes(Salt))
+        Dim HMACRIPEMD160 As New HMACRIPEMD160(Encoding.Unicode.GetBytes(Salt))
         Dim HMACRIPEMDHashResult() As Byte = HMACRIPEMD160.ComputeHash(CipherTextBuffer)
         HMACRIPEMDEncryptedString = Convert.ToBase64String(HMACRIPEMDHashResult)
         Return HMACRIPEMDEncryptedString

@@ -13,6 +13,22 @@ Namespace My
             End Get
         End Property
 
+        ''' <summary>
+        ''' Takes each setting that an earlier version saved. Mono keeps no earlier versions, so
+        ''' there each setting is set again to its current value: Mono's Save writes a setting
+        ''' that was never read as blank.
+        ''' </summary>
+        Public Shadows Sub Upgrade()
+            For Each setting As Global.System.Configuration.SettingsProperty In Properties
+                Dim previous As Object = Nothing
+                Try
+                    previous = GetPreviousVersion(setting.Name)
+                Catch ex As NotImplementedException
+                End Try
+                Me(setting.Name) = If(previous, Me(setting.Name))
+            Next
+        End Sub
+
         <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("False")>
         Public Property MySettingsUpgraded() As Boolean
             Get
