@@ -11,6 +11,8 @@ Partial Class frmOptions
 #Region " Configuration Actions "
 
     Private Sub SaveSettings()
+        App.Configuration.StationName = Me.txtStationName.Text
+        App.Configuration.OfflineMode = Me.chkUseSimpleItemNumValidation.Checked
         App.Configuration.PlantCode = Me.txtPlantCode.Text
         App.Configuration.MfrCode = Me.txtMfrCode.Text
         App.Configuration.EnableEmailNotifications = Me.chkEnableEmailNotifications.Checked
