@@ -186,7 +186,7 @@ Partial Class frmOptions
         Me.tlpMenu.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 40.0!))
         Me.tlpMenu.Location = New System.Drawing.Point(8, 44)
         Me.tlpMenu.Name = "tlpMenu"
-        Me.tlpMenu.Size = New System.Drawing.Size(130, 330)
+        Me.tlpMenu.Size = New System.Drawing.Size(130, 240)
         Me.tlpMenu.ColumnCount = 1
         Me.tlpMenu.RowCount = 6
         '
