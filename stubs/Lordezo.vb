@@ -2,7 +2,6 @@
 ' are appended as lines to a local file, unsent ones are kept pending; items come from items.txt.
 ' Like the real client, it raises its events from its own worker thread, strictly in order.
 
-Imports System.Collections.Concurrent
 Imports System.IO
 Imports System.Threading
 Imports RenleTro.RFID.EPCglobal
@@ -46,7 +45,7 @@ Namespace RenleTro.CabineTRACK.Lordezo
 
         Private Shared ReadOnly _fileLock As New Object()
         Private ReadOnly _lock As New Object()
-        Private ReadOnly _queue As New BlockingCollection(Of Action)
+        Private ReadOnly _worker As New EventWorker("HostControl")
         Private ReadOnly _pending As New List(Of TagObservation)
         Private _connected As Boolean
         Private _sentCount As Integer
@@ -57,8 +56,6 @@ Namespace RenleTro.CabineTRACK.Lordezo
         Public Sub New(ByVal address As String, ByVal port As Integer, ByVal connectionString As String)
             Me.Address = address
             Me.Port = port
-            Dim worker As New Thread(AddressOf RunWorker) With {.IsBackground = True, .Name = "HostControl worker"}
-            worker.Start()
         End Sub
 
         Public Property Address As String
@@ -217,17 +214,7 @@ Namespace RenleTro.CabineTRACK.Lordezo
         End Sub
 
         Private Sub Post(ByVal work As Action)
-            _queue.Add(work)
-        End Sub
-
-        Private Sub RunWorker()
-            For Each work As Action In _queue.GetConsumingEnumerable()
-                Try
-                    work()
-                Catch ex As Exception
-                    Global.RenleTro.Logger.Logger.Log(Global.RenleTro.Logger.LogLevel.Error, "HostControl", ex)
-                End Try
-            Next
+            _worker.Post(work)
         End Sub
 
     End Class

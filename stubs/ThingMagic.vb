@@ -2,7 +2,6 @@
 ' serial number StandInSerialNumber, whose "field" holds the tags it has written.
 ' Like a device, it raises its events from its own worker thread, strictly in order.
 
-Imports System.Collections.Concurrent
 Imports System.Threading
 Imports RenleTro.RFID.EPCglobal
 
@@ -77,17 +76,12 @@ Namespace RenleTro.RFID.ThingMagic
         ' Tags in range of the antenna: shared, so every M5eControl of the process sees the same field.
         Private Shared ReadOnly _field As New List(Of C1G2.RFIDTag)
 
-        Private ReadOnly _queue As New BlockingCollection(Of Action)
+        Private ReadOnly _worker As New EventWorker("M5eControl")
         Private ReadOnly _lock As New Object()
         Private _connected As Boolean
         Private _reading As Boolean
         Private _readTimer As Timer
         Private _power As Integer?
-
-        Public Sub New()
-            Dim worker As New Thread(AddressOf RunWorker) With {.IsBackground = True, .Name = "M5eControl worker"}
-            worker.Start()
-        End Sub
 
         Public Property PortName As String
         Public Property MaxPowerLevel As Integer = 3000
@@ -177,17 +171,7 @@ Namespace RenleTro.RFID.ThingMagic
         ' --- worker side ---
 
         Private Sub Post(ByVal work As Action)
-            _queue.Add(work)
-        End Sub
-
-        Private Sub RunWorker()
-            For Each work As Action In _queue.GetConsumingEnumerable()
-                Try
-                    work()
-                Catch ex As Exception
-                    Global.RenleTro.Logger.Logger.Log(Global.RenleTro.Logger.LogLevel.Error, "M5eControl", ex)
-                End Try
-            Next
+            _worker.Post(work)
         End Sub
 
         ' Returns True if continuous reading was on.
