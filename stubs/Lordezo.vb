@@ -126,15 +126,14 @@ Namespace RenleTro.CabineTRACK.Lordezo
             End SyncLock
         End Sub
 
-        Public Sub Reset(ByVal clearPending As Boolean, ByVal clearSentCount As Boolean, ByVal reconnect As Boolean)
+        ' Clears the pending observations and/or the sent count; restoreModes switches sending,
+        ' storing and events on again.
+        Public Sub Reset(ByVal clearPending As Boolean, ByVal clearSentCount As Boolean, ByVal restoreModes As Boolean)
             SyncLock _lock
                 If clearPending Then _pending.Clear()
                 If clearSentCount Then _sentCount = 0
             End SyncLock
-            If reconnect Then
-                Disconnect(0)
-                Connect()
-            End If
+            If restoreModes Then SetModes(True, True, True)
         End Sub
 
         Public Sub SubmitObservation(ByVal observation As TagObservation)

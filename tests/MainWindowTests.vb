@@ -10,6 +10,7 @@ Public Class MainWindowTests
 
     Public Sub New()
         With App.Configuration
+            .HostIpAddress = "127.0.0.1"
             .AdminPasswordHash = Security.EncryptStringMD5(Ui.Password)
             .OfflineMode = False
             .ReaderPort = M5eControl.StandInSerialNumber
@@ -206,10 +207,13 @@ Public Class MainWindowTests
                 Dim options As frmOptions = TryCast(f, frmOptions)
                 If options Is Nothing Then Return
                 options.txtRG900Power.Text = "20"
+                options.txtHostIPAdrs.Text = "127.0.0.2"
                 options.dtpShift2StartTime.Value = options.dtpShift2StartTime.Value.AddHours(1)
                 options.btnOK.PerformClick()
             End Sub)
         Assert.Equal(20, Reader.Power)
+        Assert.Equal("127.0.0.2", Host.Address)
+        Assert.True(WaitFor(Function() Host.IsConnected AndAlso _form.tsslHostStatus.BackColor = Color.LimeGreen))
         Assert.Equal(New TimeSpan(15, 0, 0), App.Configuration.Shift2StartTime)
         Assert.Equal(New TimeSpan(15, 0, 0), GetField(Of TimeSpan())(GetField(Of ShiftManager)(_form, "_shiftManager"), "_starts")(1))
     End Sub
