@@ -161,11 +161,11 @@ Namespace RenleTro.RFID.ThingMagic
         End Sub
 
         Public Sub WriteTag(ByVal antenna As Integer, ByVal tag As EPCEncoding)
-            Write(tag, False)
+            Write(tag)
         End Sub
 
         Public Sub ConvertTag(ByVal antenna As Integer, ByVal tag As EPCEncoding)
-            Write(tag, True)
+            Write(tag)
         End Sub
 
         ' --- worker side ---
@@ -198,7 +198,7 @@ Namespace RenleTro.RFID.ThingMagic
             If tags.Count > 0 Then RaiseEvent RFIDTagsRead(Me, tags)
         End Sub
 
-        Private Sub Write(ByVal tag As EPCEncoding, ByVal convert As Boolean)
+        Private Sub Write(ByVal tag As EPCEncoding)
             ' The reader's state is taken when the command is given.
             Dim connected As Boolean = _connected
             Dim power As Integer = Me.Power
@@ -215,7 +215,7 @@ Namespace RenleTro.RFID.ThingMagic
                      ElseIf tag Is Nothing Then
                          record = New WriteTagRecord(tag, WriteTagRecord.TagError.WriteError, "No tag data")
                      Else
-                         PutInField(tag.Bytes, convert)
+                         PutInField(tag.Bytes)
                          record = New WriteTagRecord(tag, WriteTagRecord.TagError.None)
                      End If
                      RaiseEvent TagWriteResponse(Me, record)
@@ -223,11 +223,11 @@ Namespace RenleTro.RFID.ThingMagic
                  End Sub)
         End Sub
 
-        ' A written tag is in range; a converted tag replaces the in-range tag holding the same EPC.
-        Private Shared Sub PutInField(ByVal bytes As Byte(), ByVal replace As Boolean)
+        ' A written (or converted) tag is in range; it replaces an in-range tag holding the same EPC.
+        Private Shared Sub PutInField(ByVal bytes As Byte())
             Dim written As New C1G2.RFIDTag(New EPCEncoding(bytes))
             SyncLock _field
-                Dim i As Integer = If(replace, _field.FindIndex(Function(t) t.EPCData.Bytes.SequenceEqual(bytes)), -1)
+                Dim i As Integer = _field.FindIndex(Function(t) t.EPCData.Bytes.SequenceEqual(bytes))
                 If i >= 0 Then _field(i) = written Else _field.Add(written)
             End SyncLock
         End Sub
