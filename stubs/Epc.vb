@@ -1,4 +1,4 @@
-' Stand-in for the maker's EPC (Electronic Product Code) encoding and the CabineTRACK tag types:
+' Stand-in for the maker's EPC (Electronic Product Code) encoding and the tag types:
 ' an EPC is held as plain bytes; an AWC tag's EPC is the ASCII bytes of its tag id.
 
 Imports RenleTro.RFID.EPCglobal

@@ -7,29 +7,23 @@ Namespace FTDI
 
         Public Enum StatusCode
             StOk
-            StDeviceNotFound
             StBufferTooSmall
-            StOtherError
         End Enum
 
         Public Enum DeviceType
-            Ft232R
             Ft232H
-            Ft2232H
         End Enum
 
         Public Class DeviceInfo
             Public Property ID As DeviceType
             Public Property SerialNumber As String
-            Public Property Description As String
         End Class
 
         Public Function GetDeviceList(ByRef devices As List(Of DeviceInfo)) As StatusCode
             devices = New List(Of DeviceInfo) From {
                 New DeviceInfo With {
                     .ID = DeviceType.Ft232H,
-                    .SerialNumber = Global.RenleTro.RFID.ThingMagic.M5eControl.StandInSerialNumber,
-                    .Description = "RFID reader (stand-in)"}}
+                    .SerialNumber = Global.RenleTro.RFID.ThingMagic.M5eControl.StandInSerialNumber}}
             Return StatusCode.StOk
         End Function
 

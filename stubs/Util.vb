@@ -22,8 +22,6 @@ End Namespace
 Namespace RenleTro.Logger
 
     Public Enum LogLevel
-        Info
-        Warning
         [Error]
     End Enum
 
