@@ -15,6 +15,7 @@ Public Class MainWindowTests
             .OfflineMode = False
             .ReaderPort = M5eControl.StandInSerialNumber
             .ReaderPower = 30
+            .ReadPower = 30
             .MySettingsUpgraded = True
             .Shift1StartTime = New TimeSpan(6, 0, 0)
             .Shift2StartTime = New TimeSpan(14, 0, 0)
