@@ -98,6 +98,32 @@ Partial Public Class frmOptions
         GroupBox4.Enabled = True
     End Sub
 
+    ''' <summary>
+    ''' Shows what the main window's reader reports; its settings are applied by the main window
+    ''' when the dialog closes.
+    ''' </summary>
+    Private Sub OnReaderTestClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestConnection.Click
+        lblRG900Status.Text = If(mReaderCtrl.IsResponding, "The reader is responding.", "The reader is not responding.")
+        lblRG900Info.Text = String.Concat("Port: ", mReaderCtrl.PortName, "   Power: ", mReaderCtrl.Power.ToString(), " dBm")
+    End Sub
+
+    ''' <summary>
+    ''' Sends one test message through the SMTP server typed as "host" or "host:port" (port 25
+    ''' when none is given).
+    ''' </summary>
+    Private Sub OnSendTestEmailClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSendTestEmail.Click
+        Dim server As String() = txtSMTPServerName.Text.Split(":"c)
+        Try
+            Using client As New Net.Mail.SmtpClient(server(0))
+                If server.Length > 1 Then client.Port = CInt(server(1))
+                client.Send(txtFromAddress.Text, txtToAddress.Text, txtSubject.Text, String.Empty)
+            End Using
+            MessageBox.Show(My.Resources.ResourceManager.GetString("TestEmailSentMsg"), My.Resources.ResourceManager.GetString("SuccessCaption"), MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Catch _exc As Exception
+            MessageBox.Show(_exc.GetBaseException().Message, My.Resources.ResourceManager.GetString("EmailFailCaption"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
     Private Sub OnOkClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         ' The dialog stays open, with nothing saved, unless all values are loaded.
         If AllValuesLoaded() Then

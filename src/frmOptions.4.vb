@@ -16,6 +16,8 @@ Partial Class frmOptions
         App.Configuration.PlantCode = Me.txtPlantCode.Text
         App.Configuration.MfrCode = Me.txtMfrCode.Text
         App.Configuration.EnableEmailNotifications = Me.chkEnableEmailNotifications.Checked
+        App.Configuration.FromAddress = Me.txtFromAddress.Text
+        App.Configuration.ToAddress = Me.txtToAddress.Text
 
         ' mProcCodes is keyed by combo position. With no selection the index is -1, and the lookup
         ' throws.

@@ -2,6 +2,7 @@ Imports System.Data.SqlClient
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Threading
+Imports netDumbster.smtp
 Imports CabineTRACK_Tag_Initializer
 Imports RenleTro.RFID.ThingMagic
 
@@ -82,11 +83,13 @@ Public Class OptionsDialogTests
         _form.txtRG900Power.Text = "25"
         _form.dtpShift2StartTime.Value = Date.Today.Add(New TimeSpan(15, 10, 30))
         _form.cbHostUseSQLLogin.Checked = False
+        _form.txtFromAddress.Text = "station@plant.example"
+        _form.txtToAddress.Text = "office@plant.example"
         _form.btnOK.PerformClick()
         Assert.Equal(DialogResult.OK, _form.DialogResult)
         Dim saved As ApplicationConfiguration = ApplicationConfiguration.Load()
-        Assert.Equal({"Station-U8", "127.0.0.3", "", ""},
-                     {saved.StationName, saved.HostIpAddress, saved.SqlUserId, saved.SqlPassword})
+        Assert.Equal({"Station-U8", "127.0.0.3", "", "", "station@plant.example", "office@plant.example"},
+                     {saved.StationName, saved.HostIpAddress, saved.SqlUserId, saved.SqlPassword, saved.FromAddress, saved.ToAddress})
         Assert.False(saved.OfflineMode)
         Assert.True(saved.SqlIntegratedSecurity)
         Assert.Equal(CByte(201), saved.MfrCode)
@@ -172,6 +175,45 @@ Public Class OptionsDialogTests
             server.Stop()
             rude.Stop()
             SqlConnection.ClearAllPools()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TestReaderShowsWhetherTheReaderAnswersAndItsPort()
+        Reader.Disconnect()
+        Open()
+        _form.btnRG900RFID.PerformClick()
+        _form.btnTestConnection.PerformClick()
+        Assert.Equal("The reader is not responding.", _form.lblRG900Status.Text)
+        Reader.InitPorts()
+        _form.btnTestConnection.PerformClick()
+        Assert.Equal("The reader is responding.", _form.lblRG900Status.Text)
+        Assert.Contains(M5eControl.StandInSerialNumber, _form.lblRG900Info.Text)
+    End Sub
+
+    ' The failure case sends to the port of a server that has stopped.
+    <Theory>
+    <InlineData(True, "The test e-mail was sent.|Success")>
+    <InlineData(False, "|Sending the test e-mail failed")>
+    Public Sub SendTestEmailReportsTheOutcome(ByVal listening As Boolean, ByVal expected As String)
+        Dim server As SimpleSmtpServer = SimpleSmtpServer.Start()
+        If Not listening Then server.Stop()
+        Try
+            Open()
+            _form.tbcOptions.SelectedTab = _form.tabEmailNotification
+            _form.txtSMTPServerName.Text = "127.0.0.1:" & server.Configuration.Port
+            _form.txtFromAddress.Text = "station@plant.example"
+            _form.txtToAddress.Text = "office@plant.example"
+            _form.txtSubject.Text = "Station test"
+            Dim messages As List(Of String) = WithDialogs(Sub() _form.btnSendTestEmail.PerformClick(), Sub(f) f.Close())
+            Assert.Contains(expected, Assert.Single(messages))
+            If listening Then
+                Dim mail As SmtpMessage = Assert.Single(server.ReceivedEmail)
+                Assert.Equal({"station@plant.example", "office@plant.example", "Station test"},
+                             {mail.FromAddress.ToString(), mail.ToAddresses.Single().ToString(), mail.Subject})
+            End If
+        Finally
+            server.Stop()
         End Try
     End Sub
 
