@@ -70,6 +70,7 @@ Partial Public Class frmMain
                 End If
             End If
         Catch ex As Exception
+            Logger.Log(LogLevel.Error, "frmMain.shiftChange", ex.ToString())
         End Try
 
     End Sub
@@ -202,6 +203,7 @@ Partial Public Class frmMain
 
             End If
         Catch ex As Exception
+            Logger.Log(LogLevel.Error, "frmMain.tagWriteResponse", ex.ToString())
         End Try
 
     End Sub

@@ -158,10 +158,10 @@ Partial Class frmOptions
 
         If uiButton IsNot Nothing Then
 
-            ' The tab page name is "_button" plus the button name without its first three
-            ' characters, so "btnDatabase" maps to "_buttonDatabase". Names shorter than three
+            ' The tab page name is "tab" plus the button name without its first three
+            ' characters, so "btnDatabase" maps to "tabDatabase". Names shorter than three
             ' characters throw here.
-            Dim _tabPage As TabPage = TryCast(FindControlRecursive(Me.tbcOptions, String.Concat("_button", uiButton.Name.Substring(3))), TabPage)
+            Dim _tabPage As TabPage = TryCast(FindControlRecursive(Me.tbcOptions, String.Concat("tab", uiButton.Name.Substring(3))), TabPage)
 
             Call ShowTab(_tabPage, uiButton)
 
@@ -243,8 +243,8 @@ Partial Class frmOptions
 
     Private Function GetTabTitle(ByVal tabPage As TabPage) As String
 
-        ' This reverses the mapping of ShowTabForButton: "_buttonDatabase" gives "btnDatabase".
-        Return String.Concat("btn", tabPage.Name.Substring(7))
+        ' This reverses the mapping of ShowTabForButton: "tabDatabase" gives "btnDatabase".
+        Return String.Concat("btn", tabPage.Name.Substring(3))
 
     End Function
 

@@ -260,21 +260,21 @@ Partial Class frmOptions
         Me.tabGeneral.Controls.Add(Me.lblHostIPAdrs)
         Me.tabGeneral.Controls.Add(Me.txtHostIPAdrs)
         Me.tabGeneral.Controls.Add(Me.chkUseSimpleItemNumValidation)
-        Me.tabGeneral.Name = "_buttonGeneral"
+        Me.tabGeneral.Name = "tabGeneral"
         Me.tabGeneral.Text = "General"
         Me.tabGeneral.Padding = New System.Windows.Forms.Padding(3)
         '
         'tabDatabase
         '
         Me.tabDatabase.Controls.Add(Me.GroupBox4)
-        Me.tabDatabase.Name = "_buttonDatabase"
+        Me.tabDatabase.Name = "tabDatabase"
         Me.tabDatabase.Text = "Database"
         Me.tabDatabase.Padding = New System.Windows.Forms.Padding(3)
         '
         'tabSecurity
         '
         Me.tabSecurity.Controls.Add(Me.GroupBox1)
-        Me.tabSecurity.Name = "_buttonSecurity"
+        Me.tabSecurity.Name = "tabSecurity"
         Me.tabSecurity.Text = "Security"
         Me.tabSecurity.Padding = New System.Windows.Forms.Padding(3)
         '
@@ -288,7 +288,7 @@ Partial Class frmOptions
         Me.tabRG900RFID.Controls.Add(Me.btnTestConnection)
         Me.tabRG900RFID.Controls.Add(Me.lblRG900Status)
         Me.tabRG900RFID.Controls.Add(Me.lblRG900Info)
-        Me.tabRG900RFID.Name = "_buttonRG900RFID"
+        Me.tabRG900RFID.Name = "tabRG900RFID"
         Me.tabRG900RFID.Text = "RG900 RFID"
         Me.tabRG900RFID.Padding = New System.Windows.Forms.Padding(3)
         '
@@ -300,7 +300,7 @@ Partial Class frmOptions
         Me.tabShifts.Controls.Add(Me.dtpShift2StartTime)
         Me.tabShifts.Controls.Add(Me.lblShift3StartTime)
         Me.tabShifts.Controls.Add(Me.dtpShift3StartTime)
-        Me.tabShifts.Name = "_buttonShifts"
+        Me.tabShifts.Name = "tabShifts"
         Me.tabShifts.Text = "Shifts"
         Me.tabShifts.Padding = New System.Windows.Forms.Padding(3)
         '
@@ -316,7 +316,7 @@ Partial Class frmOptions
         Me.tabTagData.Controls.Add(Me.cboFilterValue)
         Me.tabTagData.Controls.Add(Me.Label1)
         Me.tabTagData.Controls.Add(Me.cboProcessCode)
-        Me.tabTagData.Name = "_buttonTagData"
+        Me.tabTagData.Name = "tabTagData"
         Me.tabTagData.Text = "Tag Data"
         Me.tabTagData.Padding = New System.Windows.Forms.Padding(3)
         '
@@ -332,7 +332,7 @@ Partial Class frmOptions
         Me.tabEmailNotification.Controls.Add(Me.lblSubject)
         Me.tabEmailNotification.Controls.Add(Me.txtSubject)
         Me.tabEmailNotification.Controls.Add(Me.btnSendTestEmail)
-        Me.tabEmailNotification.Name = "_buttonEmailNotification"
+        Me.tabEmailNotification.Name = "tabEmailNotification"
         Me.tabEmailNotification.Text = "E-mail"
         Me.tabEmailNotification.Padding = New System.Windows.Forms.Padding(3)
         '
