@@ -70,12 +70,12 @@ Partial Class frmMain
     Private _readerControl As RenleTro.RFID.ThingMagic.M5eControl
     Private _hostControl As RenleTro.CabineTRACK.Lordezo.HostControl
     Private _runMode As frmMain.RunModes
-    Private _active As Boolean
+    Private _isWritePending As Boolean
     Private _comment As String
     Private _itemCount As Integer
     Private _isFilterEnabled As Boolean
-    Private _attemptCount As Integer
-    Private _lastTagId As Integer
+    Private _writtenCount As Integer
+    Private _readTagCount As Integer
     Private _currentTag As RenleTro.CabineTRACK.CALVENEX.IAWCTag
     Private _shiftManager As ShiftManager
     Private _tagManager As TagManager

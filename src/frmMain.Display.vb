@@ -62,9 +62,9 @@ Partial Public Class frmMain
       Me.lvwInventory.Items.Insert(ResourceBlob.ReadInt32(1948), newCrateLVI)
 
       ' Counts new rows only; repeat sightings of a listed tag do not change it.
-      _lastTagId += ResourceBlob.ReadInt32(1952)
+      _readTagCount += ResourceBlob.ReadInt32(1952)
 
-      Me.lblReadTagCount.Text = _lastTagId.ToString
+      Me.lblReadTagCount.Text = _readTagCount.ToString
 
     Next
 
@@ -174,11 +174,11 @@ Partial Public Class frmMain
 
   End Sub
 
-  Private Sub OnActiveChanged(ByVal active As Boolean)
+  Private Sub SetWritePending(ByVal pending As Boolean)
 
-    _active = active
+    _isWritePending = pending
 
-    If _active Then
+    If _isWritePending Then
       ' Records whether Start had focus when work began, so focus can be returned to it when
       ' activity ends.
       Me.btnTagInitStartStop.Tag = If(Me.btnTagInitStartStop.Focused, ResourceLookup.GetText(4676), "")
@@ -186,7 +186,7 @@ Partial Public Class frmMain
       Me.btnTagInitStartStop.Focus()
     End If
 
-    Me.Cursor = If(_active, Cursors.WaitCursor, Cursors.Default)
+    Me.Cursor = If(_isWritePending, Cursors.WaitCursor, Cursors.Default)
 
     UpdateControls()
 
@@ -220,11 +220,11 @@ Partial Public Class frmMain
     Me.txtComment.Enabled = isIdle
     Me.txtQuantity.Enabled = isIdle
     Me.chkTagRewriteMode.Enabled = isIdle
-    Me.btnTagInitStartStop.Enabled = IsRunning AndAlso Not _active AndAlso
+    Me.btnTagInitStartStop.Enabled = IsReaderConnected AndAlso Not _isWritePending AndAlso
       (_runMode = RunModes.TagInitialization OrElse (isIdle AndAlso _formValidator.IsFormValid(Me.tbpTagInitializing)))
-    Me.btnWriteTag.Enabled = IsRunning AndAlso Not _active AndAlso _runMode = RunModes.TagInitialization
-    Me.btnReadTagsStartStop.Enabled = IsRunning AndAlso _runMode <> RunModes.TagInitialization
-    Me.btnOptions.Enabled = Not _active
+    Me.btnWriteTag.Enabled = IsReaderConnected AndAlso Not _isWritePending AndAlso _runMode = RunModes.TagInitialization
+    Me.btnReadTagsStartStop.Enabled = IsReaderConnected AndAlso _runMode <> RunModes.TagInitialization
+    Me.btnOptions.Enabled = Not _isWritePending
 
   End Sub
 

@@ -43,13 +43,13 @@ Partial Public Class frmMain
         ' shown. Otherwise, 3 attempts of 10 leave 10 - 3 = 7 remaining, and once attempts reach
         ' the count no remainder is shown.
         If _itemCount > 0 Then
-            If _attemptCount < _itemCount Then
-                lblCountStatus.Text = String.Format("", _attemptCount, _itemCount, _itemCount - _attemptCount)
+            If _writtenCount < _itemCount Then
+                lblCountStatus.Text = String.Format("", _writtenCount, _itemCount, _itemCount - _writtenCount)
             Else
-                lblCountStatus.Text = String.Format("", _attemptCount, _itemCount)
+                lblCountStatus.Text = String.Format("", _writtenCount, _itemCount)
             End If
         Else
-            lblCountStatus.Text = String.Format("", _attemptCount)
+            lblCountStatus.Text = String.Format("", _writtenCount)
         End If
 
         ' Writing is allowed only after a current tag has been shown without error.
@@ -151,10 +151,10 @@ Partial Public Class frmMain
                 BeginInvoke(New M5eControl.StatusChangeDelegate(AddressOf M5EStatusChange), sender, newState)
             Else
 
-                ' While a run is active, the reader returning to IDLE is treated as the end of the
-                ' run and fed through the same record handling as written tags, as a Complete
+                ' While a write is pending, the reader returning to IDLE is treated as the end of
+                ' the write and fed through the same record handling as written tags, as a Complete
                 ' record.
-                If _active And newState = M5eControl.CtrlState.IDLE Then
+                If _isWritePending And newState = M5eControl.CtrlState.IDLE Then
                     HandleTagRecord(New WriteTagRecord("", WriteTagRecord.TagError.Complete))
                 End If
                 RefreshReaderStatus()
@@ -196,7 +196,7 @@ Partial Public Class frmMain
                 ' pending; otherwise they are dropped.
                 Select Case _runMode
                     Case RunModes.TagInitialization
-                        If _active Then
+                        If _isWritePending Then
                             HandleTagRecord(returnData)
                         End If
                 End Select

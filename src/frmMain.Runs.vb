@@ -10,9 +10,8 @@ Partial Public Class frmMain
 
 #End Region
 
-    Private Sub BeginReadCycle(ByVal clearInputs As Boolean)
-        ' Acts only during tag initialization. Returning to Idle lets the timer resume read
-        ' cycles.
+    Private Sub EndTagInitialization(ByVal clearInputs As Boolean)
+        ' Acts only during tag initialization: the run ends and the form returns to Idle.
         If _runMode = RunModes.TagInitialization Then
             Me.lblMessageValue.Text = Nothing
             Me.SetRunMode(RunModes.Idle)
@@ -36,7 +35,7 @@ Partial Public Class frmMain
             End If
             ' Only successful writes count toward _itemCount, so failed writes do not shorten a
             ' batch run.
-            _attemptCount += 1
+            _writtenCount += 1
 
             If Not _isFilterEnabled Then
                 ' Increment the current batch index in initialize mode.
@@ -67,14 +66,14 @@ Partial Public Class frmMain
             Me.lblResultValue.ForeColor = Color.Red
         End If
 
-        Me.OnActiveChanged(False)
+        Me.SetWritePending(False)
 
         ' End batch run if converting or initializing N tags.
-        If (_itemCount > 0) And Not (_attemptCount < _itemCount) Then
+        If (_itemCount > 0) And Not (_writtenCount < _itemCount) Then
             ' Reached only when a batch limit is set: an _itemCount of zero runs without limit.
             ' With _itemCount 5, the batch ends after the fifth successful write, since only
-            ' successes raise _attemptCount.
-            Me.BeginReadCycle(True)
+            ' successes raise _writtenCount.
+            Me.EndTagInitialization(True)
         End If
 
     End Sub
@@ -177,7 +176,7 @@ Partial Public Class frmMain
     Private Sub SetCurrentTag(ByVal tag As IAWCTag)
         ' Marks the form busy while a write is pending; HandleTagRecord clears it once the result
         ' arrives.
-        Me.OnActiveChanged(True)
+        Me.SetWritePending(True)
 
         Me.lblResultValue.Text = ""
         Me.lblResultValue.ForeColor = Color.Green
@@ -192,27 +191,27 @@ Partial Public Class frmMain
         _readerControl.ConvertTag(1, CType(tag, EPCEncoding))
     End Sub
 
-    Private Sub OnTimerTick(ByVal sender As Object, ByVal e As EventArgs) Handles btnReadTagsStartStop.Click
-        If IsRunning Then
+    Private Sub OnReadTagsStartStopClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnReadTagsStartStop.Click
+        If IsReaderConnected Then
             ' Each click alternates reading: Idle starts a read and switches to ReadTags, and the
             ' next click stops it and returns to Idle.
             Select Case _runMode
                 Case RunModes.Idle
-                    Me.HandleIdle()
+                    Me.StartReadingTags()
                 Case RunModes.ReadTags
-                    Me.HandleReadTags()
+                    Me.StopReadingTags()
             End Select
         End If
     End Sub
 
-    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles btnClearInventory.Click
+    Private Sub OnClearInventoryClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnClearInventory.Click
         ' Clear empties the list and the counter shown on the form.
         Me.lvwInventory.Items.Clear()
-        _lastTagId = 0
-        Me.lblReadTagCount.Text = _lastTagId.ToString()
+        _readTagCount = 0
+        Me.lblReadTagCount.Text = _readTagCount.ToString()
     End Sub
 
-    Private Sub HandleIdle()
+    Private Sub StartReadingTags()
         If _runMode = RunModes.Idle Then
             Me.SetRunMode(RunModes.ReadTags)
             Me.pbRead.Value = 0
@@ -221,7 +220,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub HandleReadTags()
+    Private Sub StopReadingTags()
         If _runMode = RunModes.ReadTags Then
             Me.pbRead.Visible = False
             _readerControl.StopRead(1)
@@ -229,7 +228,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub OnRefreshClicked(ByVal sender As Object, ByVal e As EventArgs) Handles tmrInventoryColorUpdate.Tick
+    Private Sub OnInventoryColorUpdateTick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrInventoryColorUpdate.Tick
         UpdateTagAges()
     End Sub
 

@@ -145,10 +145,7 @@ Partial Public Class frmMain
 
 #Region " Properties "
 
-    ''' <summary>
-    ''' This means the reader is connected, not that a run mode is active.
-    ''' </summary>
-    Private ReadOnly Property IsRunning As Boolean
+    Private ReadOnly Property IsReaderConnected As Boolean
         Get
             If _readerControl Is Nothing Then
                 Return False
@@ -186,7 +183,7 @@ Partial Public Class frmMain
     ''' Ticking the rewrite box asks for the password. A wrong answer unchecks the box and disables
     ''' the filter.
     ''' </summary>
-    Private Sub OnActivated(ByVal sender As Object, ByVal e As EventArgs) Handles chkTagRewriteMode.CheckedChanged
+    Private Sub OnTagRewriteModeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkTagRewriteMode.CheckedChanged
 
         If chkTagRewriteMode.Checked Then
             If Not CheckPassword(App.Configuration.AdminPasswordHash) Then
@@ -205,14 +202,14 @@ Partial Public Class frmMain
     ''' Start/Stop of tag initialization. Nothing happens while the reader is disconnected. In idle
     ''' mode a click tries to start initialization, and during initialization a click ends the run.
     ''' </summary>
-    Private Sub OnIdleTick(ByVal sender As Object, ByVal e As EventArgs) Handles btnTagInitStartStop.Click
+    Private Sub OnTagInitStartStopClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnTagInitStartStop.Click
 
-        If IsRunning Then
+        If IsReaderConnected Then
             Select Case _runMode
                 Case RunModes.Idle
-                    ProcessIdleState()
+                    StartTagInitialization()
                 Case RunModes.TagInitialization
-                    BeginReadCycle(True)
+                    EndTagInitialization(True)
                 Case RunModes.ReadTags
                     btnReadTagsStartStop.Enabled = True
             End Select
@@ -223,10 +220,10 @@ Partial Public Class frmMain
     ''' <summary>
     ''' A new tag is taken only when no tag is active, so a tag in progress is never replaced.
     ''' </summary>
-    Private Sub OnPendingTagCheck(ByVal sender As Object, ByVal e As EventArgs) Handles btnWriteTag.Click
+    Private Sub OnWriteTagClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnWriteTag.Click
 
         If _readerControl IsNot Nothing Then
-            If _runMode = RunModes.TagInitialization AndAlso Not _active Then
+            If _runMode = RunModes.TagInitialization AndAlso Not _isWritePending Then
                 SetCurrentTag(_tagManager.NextTag)
             End If
         End If
@@ -278,7 +275,7 @@ Partial Public Class frmMain
 
 #Region " Run Modes "
 
-    Private Sub ProcessIdleState()
+    Private Sub StartTagInitialization()
 
         If _runMode = RunModes.Idle Then
 
@@ -290,7 +287,7 @@ Partial Public Class frmMain
             ' For example, "0", "abc" or an empty field keep the form idle, while " 12 " starts a
             ' run of 12.
             If Integer.TryParse(txtQuantity.Text.Trim, _itemCount) AndAlso _itemCount >= 1 Then
-                _attemptCount = 0
+                _writtenCount = 0
                 DisplayNextTag()
                 App.Configuration.LastItemNumber = txtItemNumber.Text
                 ' The run mode is set before reading starts, so tag events see TagInitialization.

@@ -84,7 +84,7 @@ Public Class MainWindowTests
     Private Sub WriteOne()
         Dim before As Integer = Host.Sent.Count
         _form.btnWriteTag.PerformClick()
-        Assert.True(WaitFor(Function() Not GetField(Of Boolean)(_form, "_active") AndAlso Host.Sent.Count > before OrElse _form.lblResultValue.ForeColor = Color.Red))
+        Assert.True(WaitFor(Function() Not GetField(Of Boolean)(_form, "_isWritePending") AndAlso Host.Sent.Count > before OrElse _form.lblResultValue.ForeColor = Color.Red))
     End Sub
 
     <Fact>
