@@ -14,52 +14,52 @@ Partial Public Class frmMain
 
 #Region "RFID / Crate Processing"
 
-  Private Sub PopulateTagList(ByVal e_NewOperationTags As List(Of RenleTro.RFID.ThingMagic.C1G2.RFIDTag))
+  Private Sub PopulateTagList(ByVal tagsRead As List(Of RenleTro.RFID.ThingMagic.C1G2.RFIDTag))
 
     Me.SuspendLayout()
 
-    For Each newEpcTag As RFIDTag In e_NewOperationTags
+    For Each newEpcTag As RFIDTag In tagsRead
 
-      Dim taskTagEpcString As String = newEpcTag.EPCData.ToHexString
+      Dim epcHex As String = newEpcTag.EPCData.ToHexString
 
-      Dim newCrateLVI As ListViewItem
+      Dim row As ListViewItem
 
       ' Rows are looked up by Name, which is set to the EPC hex string below, so a repeat sighting
       ' only updates a row if that Name is kept.
-      Dim lvis() As ListViewItem = Me.lvwInventory.Items.Find(taskTagEpcString, ResourceBlob.ReadInt32(1904) <> 0)
+      Dim rows() As ListViewItem = Me.lvwInventory.Items.Find(epcHex, ResourceBlob.ReadInt32(1904) <> 0)
 
-      If lvis IsNot Nothing Then
+      If rows IsNot Nothing Then
 
-        If lvis.Length > ResourceBlob.ReadInt32(1908) Then
+        If rows.Length > ResourceBlob.ReadInt32(1908) Then
 
-          newCrateLVI = lvis(ResourceBlob.ReadInt32(1912))
+          row = rows(ResourceBlob.ReadInt32(1912))
 
-          Dim iListViewSubItem As ListViewItem.ListViewSubItem = newCrateLVI.SubItems(ResourceBlob.ReadInt32(1916))
+          Dim countCell As ListViewItem.ListViewSubItem = row.SubItems(ResourceBlob.ReadInt32(1916))
 
-          Dim iNumber As Integer = Integer.Parse(newCrateLVI.SubItems(ResourceBlob.ReadInt32(1920)).Text) + ResourceBlob.ReadInt32(1924)
+          Dim count As Integer = Integer.Parse(row.SubItems(ResourceBlob.ReadInt32(1920)).Text) + ResourceBlob.ReadInt32(1924)
 
-          iListViewSubItem.Text = iNumber.ToString
+          countCell.Text = count.ToString
 
-          newCrateLVI.BackColor = Color.White
+          row.BackColor = Color.White
           ' The last-seen time that UpdateTagAges reads.
-          newCrateLVI.Tag = DateTime.Now
+          row.Tag = DateTime.Now
 
           Continue For
         End If
 
       End If
 
-      Dim iSubItems(ResourceBlob.ReadInt32(1928) - 1) As String
-      iSubItems(ResourceBlob.ReadInt32(1932)) = taskTagEpcString
-      iSubItems(ResourceBlob.ReadInt32(1936)) = ResourceBlob.ReadInt32(1940).ToString
+      Dim cells(ResourceBlob.ReadInt32(1928) - 1) As String
+      cells(ResourceBlob.ReadInt32(1932)) = epcHex
+      cells(ResourceBlob.ReadInt32(1936)) = ResourceBlob.ReadInt32(1940).ToString
 
-      newCrateLVI = New ListViewItem(iSubItems)
-      newCrateLVI.Name = taskTagEpcString
-      newCrateLVI.BackColor = Color.White
-      newCrateLVI.Tag = DateTime.Now
-      newCrateLVI.Selected = ResourceBlob.ReadInt32(1944) <> 0
+      row = New ListViewItem(cells)
+      row.Name = epcHex
+      row.BackColor = Color.White
+      row.Tag = DateTime.Now
+      row.Selected = ResourceBlob.ReadInt32(1944) <> 0
 
-      Me.lvwInventory.Items.Insert(ResourceBlob.ReadInt32(1948), newCrateLVI)
+      Me.lvwInventory.Items.Insert(ResourceBlob.ReadInt32(1948), row)
 
       ' Counts new rows only; repeat sightings of a listed tag do not change it.
       _readTagCount += ResourceBlob.ReadInt32(1952)
@@ -76,24 +76,24 @@ Partial Public Class frmMain
 
     Me.SuspendLayout()
 
-    For Each iListViewItem As ListViewItem In Me.lvwInventory.Items
+    For Each row As ListViewItem In Me.lvwInventory.Items
 
-      If iListViewItem.Tag IsNot Nothing Then
+      If row.Tag IsNot Nothing Then
 
-        Dim lvitag_time As DateTime
-        If TypeOf iListViewItem.Tag Is DateTime Then
-          lvitag_time = CType(iListViewItem.Tag, DateTime)
+        Dim lastSeen As DateTime
+        If TypeOf row.Tag Is DateTime Then
+          lastSeen = CType(row.Tag, DateTime)
         Else
           ' A Tag that is not a DateTime gives a very large elapsed time, which the cap on minutes
           ' below then limits.
-          lvitag_time = DateTime.MinValue
+          lastSeen = DateTime.MinValue
         End If
 
-        Dim time_elapsed As TimeSpan = DateTime.Now - lvitag_time
+        Dim elapsed As TimeSpan = DateTime.Now - lastSeen
 
         ' CInt rounds to the nearest whole minute, with halves going to even, so 2.5 minutes
         ' becomes 2.
-        Dim minutes As Integer = CInt(time_elapsed.TotalMinutes)
+        Dim minutes As Integer = CInt(elapsed.TotalMinutes)
 
         If minutes >= ResourceBlob.ReadInt32(1956) Then
 
@@ -101,22 +101,22 @@ Partial Public Class frmMain
             minutes = ResourceBlob.ReadInt32(1964)
           End If
 
-          Dim iTotalSpare As Double = (minutes - ResourceBlob.ReadInt32(1968)) / ResourceBlob.ReadDouble(1972)
+          Dim fade As Double = (minutes - ResourceBlob.ReadInt32(1968)) / ResourceBlob.ReadDouble(1972)
 
-          Dim iA As Integer = ResourceBlob.ReadInt32(1980)
-          Dim iR As Integer = ResourceBlob.ReadInt32(1984)
-          Dim iG As Integer = ResourceBlob.ReadInt32(1988) - CInt(ResourceBlob.ReadDouble(1992) * iTotalSpare)
-          Dim iB As Integer = ResourceBlob.ReadInt32(2000) - CInt(ResourceBlob.ReadDouble(2004) * iTotalSpare)
+          Dim alpha As Integer = ResourceBlob.ReadInt32(1980)
+          Dim red As Integer = ResourceBlob.ReadInt32(1984)
+          Dim green As Integer = ResourceBlob.ReadInt32(1988) - CInt(ResourceBlob.ReadDouble(1992) * fade)
+          Dim blue As Integer = ResourceBlob.ReadInt32(2000) - CInt(ResourceBlob.ReadDouble(2004) * fade)
 
           ' Color.FromArgb throws if any component falls outside 0 to 255, so the cap on minutes
-          ' limits how far iG and iB can drop.
-          iListViewItem.BackColor = Color.FromArgb(iA, iR, iG, iB)
+          ' limits how far green and blue can drop.
+          row.BackColor = Color.FromArgb(alpha, red, green, blue)
 
           ' Once the rounded age equals this threshold, Tag is cleared, so later passes skip the
           ' row and its colour stays fixed until PopulateTagList sees the tag again and restores a
           ' timestamp.
           If minutes = ResourceBlob.ReadInt32(2012) Then
-            iListViewItem.Tag = Nothing
+            row.Tag = Nothing
           End If
 
         End If

@@ -90,40 +90,40 @@ Partial Public Class frmMain
             ' The second argument tells the dialog whether the form is running, meaning not idle.
             Dim form = New frmOptions(_readerControl, (_runMode <> RunModes.Idle))
             Try
-                Dim oldDisplay As Byte = 0
-                Dim oldReader As Byte = 0
-                Dim oldBoard As Byte = 0
-                Dim oldProduct As Byte = 0
-                Dim oldRegion As Byte = 0
+                Dim oldMfrCode As Byte = 0
+                Dim oldPlantCode As Byte = 0
+                Dim oldStationId As Byte = 0
+                Dim oldFilterValue As Byte = 0
+                Dim oldProcessCode As Byte = 0
 
 
                 ' Values are captured before the dialog opens so changes made in it can be
                 ' detected afterwards.
-                oldDisplay = App.Configuration.MfrCode
-                oldReader = App.Configuration.PlantCode
-                oldBoard = App.Configuration.StationId
-                oldProduct = App.Configuration.FilterValue
-                oldRegion = App.Configuration.DefaultProcessCode
+                oldMfrCode = App.Configuration.MfrCode
+                oldPlantCode = App.Configuration.PlantCode
+                oldStationId = App.Configuration.StationId
+                oldFilterValue = App.Configuration.FilterValue
+                oldProcessCode = App.Configuration.DefaultProcessCode
 
 
-                Dim oldTimeStamp As TimeSpan
-                Dim oldScrapTimeStamp As TimeSpan
-                Dim oldTestTimeStamp As TimeSpan
+                Dim oldShift1Start As TimeSpan
+                Dim oldShift2Start As TimeSpan
+                Dim oldShift3Start As TimeSpan
 
-                oldTimeStamp = App.Configuration.Shift1StartTime
-                oldScrapTimeStamp = App.Configuration.Shift2StartTime
-                oldTestTimeStamp = App.Configuration.Shift3StartTime
-
-
-                Dim oldUser As String
-                oldUser = App.Configuration.HostIpAddress
+                oldShift1Start = App.Configuration.Shift1StartTime
+                oldShift2Start = App.Configuration.Shift2StartTime
+                oldShift3Start = App.Configuration.Shift3StartTime
 
 
-                Dim result As DialogResult = form.ShowDialog()
+                Dim oldHostIpAddress As String
+                oldHostIpAddress = App.Configuration.HostIpAddress
+
+
+                form.ShowDialog()
 
 
                 ' A changed host address resets the host connection and reconnects it there.
-                If App.Configuration.HostIpAddress <> oldUser Then
+                If App.Configuration.HostIpAddress <> oldHostIpAddress Then
                     _hostControl.Address = App.Configuration.HostIpAddress
                     _hostControl.Reset(True, True, True)
                     _hostControl.Disconnect(1000)
@@ -131,16 +131,16 @@ Partial Public Class frmMain
                 End If
 
 
-                If oldTimeStamp <> App.Configuration.Shift1StartTime OrElse oldScrapTimeStamp <> App.Configuration.Shift2StartTime OrElse _
-                oldTestTimeStamp <> App.Configuration.Shift3StartTime Then
+                If oldShift1Start <> App.Configuration.Shift1StartTime OrElse oldShift2Start <> App.Configuration.Shift2StartTime OrElse _
+                oldShift3Start <> App.Configuration.Shift3StartTime Then
                     _shiftManager = New ShiftManager(App.Configuration.Shift1StartTime, App.Configuration.Shift2StartTime, App.Configuration.Shift3StartTime)
                     AddHandler _shiftManager.OnShiftChange, AddressOf shiftChange
                     UpdateStatusLabel()
                     ' Built after the new shift manager so it takes the new batch timings.
                     _tagManager = New TagManager(_shiftManager)
-                ElseIf App.Configuration.MfrCode <> oldDisplay OrElse App.Configuration.PlantCode <> oldReader OrElse _
-                App.Configuration.StationId <> oldBoard OrElse App.Configuration.FilterValue <> oldProduct OrElse _
-                App.Configuration.DefaultProcessCode <> oldRegion Then
+                ElseIf App.Configuration.MfrCode <> oldMfrCode OrElse App.Configuration.PlantCode <> oldPlantCode OrElse _
+                App.Configuration.StationId <> oldStationId OrElse App.Configuration.FilterValue <> oldFilterValue OrElse _
+                App.Configuration.DefaultProcessCode <> oldProcessCode Then
                     ' Timings are unchanged, so the current shift manager is kept and only the tag
                     ' manager is rebuilt for the new defaults.
                     _tagManager = New TagManager(_shiftManager)

@@ -46,7 +46,7 @@ Partial Public Class frmMain
             App.Configuration.SqlIntegratedSecurity = csb.IntegratedSecurity
 
             App.Configuration.MySettingsUpgraded = True
-            Dim bt As Boolean = App.Configuration.Write()
+            App.Configuration.Write()
 
         End If
 

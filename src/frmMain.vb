@@ -98,7 +98,7 @@ Partial Public Class frmMain
         If _runMode <> RunModes.Idle Then
 
             Dim modeName As String = If(_runMode = RunModes.TagInitialization, "Tag initialization", "Tag reading")
-            Dim result As DialogResult = MessageBox.Show("Please stop the following before closing: " & modeName, Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show("Please stop the following before closing: " & modeName, Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
             Select Case _runMode
                 Case RunModes.TagInitialization
@@ -133,7 +133,7 @@ Partial Public Class frmMain
             _hostControl.SetModes(False, False, False)
             RemoveHandler _hostControl.TagObservationSent, AddressOf tagObservationAdded
             RemoveHandler _hostControl.TagObservationStored, AddressOf tagObservationStored
-            Dim disconnected As Boolean = _hostControl.Disconnect(5000)
+            _hostControl.Disconnect(5000)
             RemoveHandler _hostControl.ConnectionStatusChanged, AddressOf hostConnectionStatusChanged
         End If
 
