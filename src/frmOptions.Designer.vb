@@ -47,7 +47,7 @@ Partial Class frmOptions
     Friend WithEvents tbcOptions As System.Windows.Forms.TabControl
     Friend WithEvents tabDatabase As System.Windows.Forms.TabPage
     Friend WithEvents tabSecurity As System.Windows.Forms.TabPage
-    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents grpChangePassword As System.Windows.Forms.GroupBox
     Friend WithEvents lblCurrentPassword As System.Windows.Forms.Label
     Friend WithEvents btnSetNewPassword As System.Windows.Forms.Button
     Friend WithEvents txtNewPassword2 As System.Windows.Forms.TextBox
@@ -86,19 +86,19 @@ Partial Class frmOptions
         Me.lblHostIPAdrs = New System.Windows.Forms.Label()
         Me.txtHostIPAdrs = New System.Windows.Forms.TextBox()
         Me.chkUseSimpleItemNumValidation = New System.Windows.Forms.CheckBox()
-        Me.GroupBox4 = New System.Windows.Forms.GroupBox()
-        Me.Label13 = New System.Windows.Forms.Label()
+        Me.grpSQLLogin = New System.Windows.Forms.GroupBox()
+        Me.lblHostSQLDataSource = New System.Windows.Forms.Label()
         Me.txtHostSQLDataSource = New System.Windows.Forms.TextBox()
-        Me.Label10 = New System.Windows.Forms.Label()
+        Me.lblHostSqlInitialCatalog = New System.Windows.Forms.Label()
         Me.txtHostSqlInitialCatalog = New System.Windows.Forms.TextBox()
         Me.cbHostUseSQLLogin = New System.Windows.Forms.CheckBox()
         Me.pnlHostSQLLogin = New System.Windows.Forms.Panel()
-        Me.Label11 = New System.Windows.Forms.Label()
+        Me.lblHostSQLUser = New System.Windows.Forms.Label()
         Me.txtHostSQLUser = New System.Windows.Forms.TextBox()
-        Me.Label12 = New System.Windows.Forms.Label()
+        Me.lblHostSQLPassword = New System.Windows.Forms.Label()
         Me.txtHostSQLPassword = New System.Windows.Forms.TextBox()
         Me.btnSQLTest = New System.Windows.Forms.Button()
-        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.grpChangePassword = New System.Windows.Forms.GroupBox()
         Me.lblCurrentPassword = New System.Windows.Forms.Label()
         Me.txtCurrentPassword = New System.Windows.Forms.TextBox()
         Me.lblNewPassword1 = New System.Windows.Forms.Label()
@@ -128,7 +128,7 @@ Partial Class frmOptions
         Me.txtStationId = New System.Windows.Forms.TextBox()
         Me.lblFilterValue = New System.Windows.Forms.Label()
         Me.cboFilterValue = New System.Windows.Forms.ComboBox()
-        Me.Label1 = New System.Windows.Forms.Label()
+        Me.lblProcessCode = New System.Windows.Forms.Label()
         Me.cboProcessCode = New System.Windows.Forms.ComboBox()
         Me.chkEnableEmailNotifications = New System.Windows.Forms.CheckBox()
         Me.lblSMTPServerName = New System.Windows.Forms.Label()
@@ -149,9 +149,9 @@ Partial Class frmOptions
         Me.tabShifts.SuspendLayout()
         Me.tabTagData.SuspendLayout()
         Me.tabEmailNotification.SuspendLayout()
-        Me.GroupBox4.SuspendLayout()
+        Me.grpSQLLogin.SuspendLayout()
         Me.pnlHostSQLLogin.SuspendLayout()
-        Me.GroupBox1.SuspendLayout()
+        Me.grpChangePassword.SuspendLayout()
         Me.SuspendLayout()
         '
         'lblOptionName
@@ -266,14 +266,14 @@ Partial Class frmOptions
         '
         'tabDatabase
         '
-        Me.tabDatabase.Controls.Add(Me.GroupBox4)
+        Me.tabDatabase.Controls.Add(Me.grpSQLLogin)
         Me.tabDatabase.Name = "tabDatabase"
         Me.tabDatabase.Text = "Database"
         Me.tabDatabase.Padding = New System.Windows.Forms.Padding(3)
         '
         'tabSecurity
         '
-        Me.tabSecurity.Controls.Add(Me.GroupBox1)
+        Me.tabSecurity.Controls.Add(Me.grpChangePassword)
         Me.tabSecurity.Name = "tabSecurity"
         Me.tabSecurity.Text = "Security"
         Me.tabSecurity.Padding = New System.Windows.Forms.Padding(3)
@@ -314,7 +314,7 @@ Partial Class frmOptions
         Me.tabTagData.Controls.Add(Me.txtStationId)
         Me.tabTagData.Controls.Add(Me.lblFilterValue)
         Me.tabTagData.Controls.Add(Me.cboFilterValue)
-        Me.tabTagData.Controls.Add(Me.Label1)
+        Me.tabTagData.Controls.Add(Me.lblProcessCode)
         Me.tabTagData.Controls.Add(Me.cboProcessCode)
         Me.tabTagData.Name = "tabTagData"
         Me.tabTagData.Text = "Tag Data"
@@ -369,26 +369,26 @@ Partial Class frmOptions
         Me.chkUseSimpleItemNumValidation.Text = "Offline: accept item numbers without host look-up"
         Me.chkUseSimpleItemNumValidation.AutoSize = True
         '
-        'GroupBox4
+        'grpSQLLogin
         '
-        Me.GroupBox4.Controls.Add(Me.Label13)
-        Me.GroupBox4.Controls.Add(Me.txtHostSQLDataSource)
-        Me.GroupBox4.Controls.Add(Me.Label10)
-        Me.GroupBox4.Controls.Add(Me.txtHostSqlInitialCatalog)
-        Me.GroupBox4.Controls.Add(Me.cbHostUseSQLLogin)
-        Me.GroupBox4.Controls.Add(Me.pnlHostSQLLogin)
-        Me.GroupBox4.Controls.Add(Me.btnSQLTest)
-        Me.GroupBox4.Location = New System.Drawing.Point(8, 8)
-        Me.GroupBox4.Name = "GroupBox4"
-        Me.GroupBox4.Size = New System.Drawing.Size(420, 250)
-        Me.GroupBox4.Text = "Host database"
+        Me.grpSQLLogin.Controls.Add(Me.lblHostSQLDataSource)
+        Me.grpSQLLogin.Controls.Add(Me.txtHostSQLDataSource)
+        Me.grpSQLLogin.Controls.Add(Me.lblHostSqlInitialCatalog)
+        Me.grpSQLLogin.Controls.Add(Me.txtHostSqlInitialCatalog)
+        Me.grpSQLLogin.Controls.Add(Me.cbHostUseSQLLogin)
+        Me.grpSQLLogin.Controls.Add(Me.pnlHostSQLLogin)
+        Me.grpSQLLogin.Controls.Add(Me.btnSQLTest)
+        Me.grpSQLLogin.Location = New System.Drawing.Point(8, 8)
+        Me.grpSQLLogin.Name = "grpSQLLogin"
+        Me.grpSQLLogin.Size = New System.Drawing.Size(420, 250)
+        Me.grpSQLLogin.Text = "Host database"
         '
-        'Label13
+        'lblHostSQLDataSource
         '
-        Me.Label13.Location = New System.Drawing.Point(12, 28)
-        Me.Label13.Name = "Label13"
-        Me.Label13.Text = "Server:"
-        Me.Label13.AutoSize = True
+        Me.lblHostSQLDataSource.Location = New System.Drawing.Point(12, 28)
+        Me.lblHostSQLDataSource.Name = "lblHostSQLDataSource"
+        Me.lblHostSQLDataSource.Text = "Server:"
+        Me.lblHostSQLDataSource.AutoSize = True
         '
         'txtHostSQLDataSource
         '
@@ -396,12 +396,12 @@ Partial Class frmOptions
         Me.txtHostSQLDataSource.Name = "txtHostSQLDataSource"
         Me.txtHostSQLDataSource.Size = New System.Drawing.Size(200, 20)
         '
-        'Label10
+        'lblHostSqlInitialCatalog
         '
-        Me.Label10.Location = New System.Drawing.Point(12, 58)
-        Me.Label10.Name = "Label10"
-        Me.Label10.Text = "Database:"
-        Me.Label10.AutoSize = True
+        Me.lblHostSqlInitialCatalog.Location = New System.Drawing.Point(12, 58)
+        Me.lblHostSqlInitialCatalog.Name = "lblHostSqlInitialCatalog"
+        Me.lblHostSqlInitialCatalog.Text = "Database:"
+        Me.lblHostSqlInitialCatalog.AutoSize = True
         '
         'txtHostSqlInitialCatalog
         '
@@ -418,21 +418,21 @@ Partial Class frmOptions
         '
         'pnlHostSQLLogin
         '
-        Me.pnlHostSQLLogin.Controls.Add(Me.Label11)
+        Me.pnlHostSQLLogin.Controls.Add(Me.lblHostSQLUser)
         Me.pnlHostSQLLogin.Controls.Add(Me.txtHostSQLUser)
-        Me.pnlHostSQLLogin.Controls.Add(Me.Label12)
+        Me.pnlHostSQLLogin.Controls.Add(Me.lblHostSQLPassword)
         Me.pnlHostSQLLogin.Controls.Add(Me.txtHostSQLPassword)
         Me.pnlHostSQLLogin.Location = New System.Drawing.Point(6, 112)
         Me.pnlHostSQLLogin.Name = "pnlHostSQLLogin"
         Me.pnlHostSQLLogin.Size = New System.Drawing.Size(400, 64)
         Me.pnlHostSQLLogin.Enabled = False
         '
-        'Label11
+        'lblHostSQLUser
         '
-        Me.Label11.Location = New System.Drawing.Point(6, 9)
-        Me.Label11.Name = "Label11"
-        Me.Label11.Text = "User:"
-        Me.Label11.AutoSize = True
+        Me.lblHostSQLUser.Location = New System.Drawing.Point(6, 9)
+        Me.lblHostSQLUser.Name = "lblHostSQLUser"
+        Me.lblHostSQLUser.Text = "User:"
+        Me.lblHostSQLUser.AutoSize = True
         '
         'txtHostSQLUser
         '
@@ -440,12 +440,12 @@ Partial Class frmOptions
         Me.txtHostSQLUser.Name = "txtHostSQLUser"
         Me.txtHostSQLUser.Size = New System.Drawing.Size(200, 20)
         '
-        'Label12
+        'lblHostSQLPassword
         '
-        Me.Label12.Location = New System.Drawing.Point(6, 39)
-        Me.Label12.Name = "Label12"
-        Me.Label12.Text = "Password:"
-        Me.Label12.AutoSize = True
+        Me.lblHostSQLPassword.Location = New System.Drawing.Point(6, 39)
+        Me.lblHostSQLPassword.Name = "lblHostSQLPassword"
+        Me.lblHostSQLPassword.Text = "Password:"
+        Me.lblHostSQLPassword.AutoSize = True
         '
         'txtHostSQLPassword
         '
@@ -461,19 +461,19 @@ Partial Class frmOptions
         Me.btnSQLTest.Size = New System.Drawing.Size(120, 26)
         Me.btnSQLTest.Text = "Test connection"
         '
-        'GroupBox1
+        'grpChangePassword
         '
-        Me.GroupBox1.Controls.Add(Me.lblCurrentPassword)
-        Me.GroupBox1.Controls.Add(Me.txtCurrentPassword)
-        Me.GroupBox1.Controls.Add(Me.lblNewPassword1)
-        Me.GroupBox1.Controls.Add(Me.txtNewPassword1)
-        Me.GroupBox1.Controls.Add(Me.lblNewPassword2)
-        Me.GroupBox1.Controls.Add(Me.txtNewPassword2)
-        Me.GroupBox1.Controls.Add(Me.btnSetNewPassword)
-        Me.GroupBox1.Location = New System.Drawing.Point(8, 8)
-        Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(420, 170)
-        Me.GroupBox1.Text = "Change password"
+        Me.grpChangePassword.Controls.Add(Me.lblCurrentPassword)
+        Me.grpChangePassword.Controls.Add(Me.txtCurrentPassword)
+        Me.grpChangePassword.Controls.Add(Me.lblNewPassword1)
+        Me.grpChangePassword.Controls.Add(Me.txtNewPassword1)
+        Me.grpChangePassword.Controls.Add(Me.lblNewPassword2)
+        Me.grpChangePassword.Controls.Add(Me.txtNewPassword2)
+        Me.grpChangePassword.Controls.Add(Me.btnSetNewPassword)
+        Me.grpChangePassword.Location = New System.Drawing.Point(8, 8)
+        Me.grpChangePassword.Name = "grpChangePassword"
+        Me.grpChangePassword.Size = New System.Drawing.Size(420, 170)
+        Me.grpChangePassword.Text = "Change password"
         '
         'lblCurrentPassword
         '
@@ -677,12 +677,12 @@ Partial Class frmOptions
         Me.cboFilterValue.Size = New System.Drawing.Size(150, 21)
         Me.cboFilterValue.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
-        'Label1
+        'lblProcessCode
         '
-        Me.Label1.Location = New System.Drawing.Point(12, 138)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Text = "Process code:"
-        Me.Label1.AutoSize = True
+        Me.lblProcessCode.Location = New System.Drawing.Point(12, 138)
+        Me.lblProcessCode.Name = "lblProcessCode"
+        Me.lblProcessCode.Text = "Process code:"
+        Me.lblProcessCode.AutoSize = True
         '
         'cboProcessCode
         '
@@ -774,9 +774,9 @@ Partial Class frmOptions
         Me.Name = "frmOptions"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Options"
-        Me.GroupBox1.ResumeLayout(False)
+        Me.grpChangePassword.ResumeLayout(False)
         Me.pnlHostSQLLogin.ResumeLayout(False)
-        Me.GroupBox4.ResumeLayout(False)
+        Me.grpSQLLogin.ResumeLayout(False)
         Me.tabEmailNotification.ResumeLayout(False)
         Me.tabTagData.ResumeLayout(False)
         Me.tabShifts.ResumeLayout(False)

@@ -29,13 +29,13 @@ Partial Public Class frmOptions
 
         cboRG900SerialNumber.Items.Clear()
 
-        Dim codes As List(Of FTDI.FTDI.DeviceInfo)
-        Dim sts As FTDI.FTDI.StatusCode
+        Dim devices As List(Of FTDI.FTDI.DeviceInfo)
+        Dim status As FTDI.FTDI.StatusCode
 
-        codes = Nothing
-        sts = FTDI.FTDI.StatusCode.StBufferTooSmall
-        If ListDevices(codes, sts) Then
-            For Each devinfo As FTDI.FTDI.DeviceInfo In codes
+        devices = Nothing
+        status = FTDI.FTDI.StatusCode.StBufferTooSmall
+        If ListDevices(devices, status) Then
+            For Each devinfo As FTDI.FTDI.DeviceInfo In devices
                 ' Only Ft232H readers are listed. Each Add result becomes the SelectedIndex, so
                 ' the last matching device ends up selected.
                 If devinfo.ID = FTDI.FTDI.DeviceType.Ft232H Then
@@ -59,18 +59,17 @@ Partial Public Class frmOptions
         For Each code As FilterValues In [Enum].GetValues(GetType(FilterValues))
 
             If Not code.ToString().Equals("-") Then
-                Dim idx As Int32
-                idx = cboFilterValue.Items.Add(code)
+                cboFilterValue.Items.Add(code)
             End If
         Next
 
         _validator = New FormValidator()
-        AddHandler _validator.MovingFocusToControl, AddressOf mValidator_MovingFocusToControl
+        AddHandler _validator.MovingFocusToControl, AddressOf validator_MovingFocusToControl
 
         LoadSettings()
     End Sub
 
-    Private Sub ValidateConfiguration(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetNewPassword.Click
+    Private Sub OnSetNewPasswordClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetNewPassword.Click
         ' The stored password is a hash, so the entered text is hashed before the comparison. The
         ' fields are cleared only after a successful change.
         If Security.EncryptStringMD5(txtCurrentPassword.Text) = App.Configuration.AdminPasswordHash Then
@@ -78,7 +77,7 @@ Partial Public Class frmOptions
                 ' The new password is written to the configuration right away, so a later Cancel
                 ' does not undo it.
                 App.Configuration.AdminPasswordHash = Security.EncryptStringMD5(txtNewPassword1.Text)
-                Dim saved As Boolean = App.Configuration.Write()
+                App.Configuration.Write()
                 txtCurrentPassword.Text = Nothing
                 txtNewPassword1.Text = Nothing
                 txtNewPassword2.Text = Nothing
@@ -93,9 +92,9 @@ Partial Public Class frmOptions
     Private Sub OnSqlTestClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSQLTest.Click
         ' Login fields are locked while the test runs so the connection string cannot change
         ' mid-test.
-        GroupBox4.Enabled = False
-        RunScript(BuildConnectionString())
-        GroupBox4.Enabled = True
+        grpSQLLogin.Enabled = False
+        TestConnection(BuildConnectionString())
+        grpSQLLogin.Enabled = True
     End Sub
 
     ''' <summary>
@@ -125,8 +124,8 @@ Partial Public Class frmOptions
     End Sub
 
     Private Sub OnOkClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        ' The dialog stays open, with nothing saved, unless all values are loaded.
-        If AllValuesLoaded() Then
+        ' The dialog stays open, with nothing saved, unless all values are valid.
+        If AllValuesValid() Then
             SaveSettings()
             DialogResult = System.Windows.Forms.DialogResult.OK
         End If
@@ -140,15 +139,15 @@ Partial Public Class frmOptions
     ''' Every rule of the validator passes and the process code and filter value lists have a
     ''' selection, which SaveSettings needs.
     ''' </summary>
-    Private Function AllValuesLoaded() As Boolean
+    Private Function AllValuesValid() As Boolean
         Return _validator.IsFormValid(Me) AndAlso cboProcessCode.SelectedIndex >= 0 AndAlso cboFilterValue.SelectedIndex >= 0
     End Function
 
     ''' <summary>
     ''' Lists the attached FTDI devices; True when the list could be read.
     ''' </summary>
-    Private Function ListDevices(ByRef codes As List(Of FTDI.FTDI.DeviceInfo), ByRef sts As FTDI.FTDI.StatusCode) As Boolean
-        sts = New FTDI.FTDI().GetDeviceList(codes)
-        Return sts = FTDI.FTDI.StatusCode.StOk
+    Private Function ListDevices(ByRef devices As List(Of FTDI.FTDI.DeviceInfo), ByRef status As FTDI.FTDI.StatusCode) As Boolean
+        status = New FTDI.FTDI().GetDeviceList(devices)
+        Return status = FTDI.FTDI.StatusCode.StOk
     End Function
 End Class

@@ -11,7 +11,7 @@ Partial Public Class frmOptions
 
   ''<summary>Handles Form Validation functions, such as enabling/disabling the save button if the data entered on the form is incorrect</summary>
 
-  Public Sub mValidator_MovingFocusToControl(Ctrl As Control)
+  Public Sub validator_MovingFocusToControl(Ctrl As Control)
     ' A control not placed directly on a TabPage passes Nothing.
     ShowTab(TryCast(Ctrl.Parent, TabPage), Nothing)
   End Sub
@@ -64,6 +64,6 @@ Partial Public Class frmOptions
     txtHostSqlInitialCatalog.Text = App.Configuration.SqlDatabase
     cbHostUseSQLLogin.Checked = Not App.Configuration.SqlIntegratedSecurity
 
-    _lastResult = BuildConnectionString()
+    _lastConnectionString = BuildConnectionString()
   End Sub
 End Class

@@ -30,14 +30,11 @@ Partial Class frmOptions
         App.Configuration.ReaderPower = CInt(Me.txtRG900Power.Text)
 
         ' Only the time of day is kept, without seconds.
-        Dim _dtValue As Date = Me.dtpShift1StartTime.Value
-        App.Configuration.Shift1StartTime = ToTimeSpanOfDay(_dtValue.TimeOfDay)
+        App.Configuration.Shift1StartTime = ToTimeSpanOfDay(Me.dtpShift1StartTime.Value.TimeOfDay)
 
-        _dtValue = Me.dtpShift2StartTime.Value
-        App.Configuration.Shift2StartTime = ToTimeSpanOfDay(_dtValue.TimeOfDay)
+        App.Configuration.Shift2StartTime = ToTimeSpanOfDay(Me.dtpShift2StartTime.Value.TimeOfDay)
 
-        _dtValue = Me.dtpShift3StartTime.Value
-        App.Configuration.Shift3StartTime = ToTimeSpanOfDay(_dtValue.TimeOfDay)
+        App.Configuration.Shift3StartTime = ToTimeSpanOfDay(Me.dtpShift3StartTime.Value.TimeOfDay)
 
         App.Configuration.ReaderPort = Me.cboRG900SerialNumber.SelectedItem
         App.Configuration.HostIpAddress = Net.IPAddress.Parse(Me.txtHostIPAdrs.Text).ToString()
@@ -116,16 +113,14 @@ Partial Class frmOptions
 
     End Function
 
-    Private Sub RunScript(ByVal sqlTest As String)
-
-        Dim _connStr As String = sqlTest
+    Private Sub TestConnection(ByVal connectionString As String)
 
         Try
 
-            ' The connection is only opened and then closed, to test it. No script is run.
+            ' The connection is only opened and then closed, to test it.
             Using _connTest As New SqlClient.SqlConnection()
 
-                _connTest.ConnectionString = _connStr
+                _connTest.ConnectionString = connectionString
 
                 _connTest.Open()
 
@@ -134,13 +129,13 @@ Partial Class frmOptions
             End Using
 
             ' This is recorded only after Open succeeds.
-            _lastResult = _connStr
+            _lastConnectionString = connectionString
 
             MessageBox.Show(My.Resources.ResourceManager.GetString("UpdateInitialCatalogMsg"), My.Resources.ResourceManager.GetString("SuccessCaption"), MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         Catch _sqlExc As SqlClient.SqlException
 
-            Dim _errMsg As DialogResult = MessageBox.Show(_sqlExc.Message, My.Resources.ResourceManager.GetString("SqlFailCaption"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(_sqlExc.Message, My.Resources.ResourceManager.GetString("SqlFailCaption"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
         Catch _exc As Exception
 
@@ -180,7 +175,7 @@ Partial Class frmOptions
 
                 _activeTabPage = tabPage
 
-                If uiButton Is Nothing Then uiButton = FindTabButton(Me.tlpMenu, GetTabTitle(tabPage))
+                If uiButton Is Nothing Then uiButton = FindTabButton(Me.tlpMenu, GetTabButtonName(tabPage))
 
                 If uiButton IsNot Nothing Then
 
@@ -241,7 +236,7 @@ Partial Class frmOptions
 
     End Function
 
-    Private Function GetTabTitle(ByVal tabPage As TabPage) As String
+    Private Function GetTabButtonName(ByVal tabPage As TabPage) As String
 
         ' This reverses the mapping of ShowTabForButton: "tabDatabase" gives "btnDatabase".
         Return String.Concat("btn", tabPage.Name.Substring(3))
@@ -254,9 +249,7 @@ Partial Class frmOptions
 
     Private Sub OnTabButtonClick(ByVal sender As Object, e As EventArgs) Handles btnGeneral.Click, btnDatabase.Click, btnSecurity.Click, btnRG900RFID.Click, btnShifts.Click, btnTagData.Click
 
-        Dim _button As Button = TryCast(sender, Button)
-
-        Call HighlightTabButton(_button)
+        Call HighlightTabButton(TryCast(sender, Button))
 
     End Sub
 

@@ -18,19 +18,19 @@ Partial Public Class frmOptions
     Friend WithEvents btnGeneral As System.Windows.Forms.Button
     Friend WithEvents btnSQLTest As System.Windows.Forms.Button
     Friend WithEvents cboProcessCode As System.Windows.Forms.ComboBox
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblProcessCode As System.Windows.Forms.Label
     Friend WithEvents chkUseSimpleItemNumValidation As System.Windows.Forms.CheckBox
-    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents grpSQLLogin As System.Windows.Forms.GroupBox
     Friend WithEvents pnlHostSQLLogin As System.Windows.Forms.Panel
     Friend WithEvents txtHostSQLUser As System.Windows.Forms.TextBox
-    Friend WithEvents Label11 As System.Windows.Forms.Label
-    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents lblHostSQLUser As System.Windows.Forms.Label
+    Friend WithEvents lblHostSQLPassword As System.Windows.Forms.Label
     Friend WithEvents txtHostSQLPassword As System.Windows.Forms.TextBox
     Friend WithEvents cbHostUseSQLLogin As System.Windows.Forms.CheckBox
     Friend WithEvents txtHostSqlInitialCatalog As System.Windows.Forms.TextBox
-    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents lblHostSqlInitialCatalog As System.Windows.Forms.Label
     Friend WithEvents txtHostSQLDataSource As System.Windows.Forms.TextBox
-    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents lblHostSQLDataSource As System.Windows.Forms.Label
 
 #Region "Declarations"
     ''' <summary>
@@ -47,7 +47,7 @@ Partial Public Class frmOptions
     ''' </summary>
     Private _enabledFlag As Boolean = My.Settings.boolTestMode
     Private _validator As FormValidator
-    Private _lastResult As String = ""
+    Private _lastConnectionString As String = ""
 
 #End Region 'Declarations
 

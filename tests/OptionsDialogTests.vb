@@ -170,7 +170,7 @@ Public Class OptionsDialogTests
             _form.txtHostSQLPassword.Text = password
             Dim messages As List(Of String) = WithDialogs(Sub() _form.btnSQLTest.PerformClick(), Sub(f) f.Close())
             Assert.Contains(expected, Assert.Single(messages))
-            Assert.True(_form.GroupBox4.Enabled)
+            Assert.True(_form.grpSQLLogin.Enabled)
         Finally
             server.Stop()
             rude.Stop()
