@@ -19,15 +19,13 @@ Public Module Security
     '''<returns>The encrypted string.</returns>
     '''<remarks></remarks>
     Public Function EncryptStringMD5(ByVal PlainTextString As String) As String
-        Dim MD5EncryptedString As String = Nothing
         ' A Nothing argument makes GetBytes throw ArgumentNullException. An empty string hashes
         ' zero bytes and still returns a full-length digest.
         Dim CipherTextBuffer() As Byte = Encoding.Unicode.GetBytes(PlainTextString)
         Dim Md5Provider As New MD5CryptoServiceProvider
         Dim MD5HashResult() As Byte = Md5Provider.ComputeHash(CipherTextBuffer)
         ' MD5 yields 16 bytes, so the result is always 24 Base64 characters ending in "==".
-        MD5EncryptedString = Convert.ToBase64String(MD5HashResult)
-        Return MD5EncryptedString
+        Return Convert.ToBase64String(MD5HashResult)
     End Function
 
     '''<summary>
@@ -39,7 +37,6 @@ Public Module Security
     '''<returns>The encrypted string.</returns>
     '''<remarks></remarks>
     Public Function EncryptStringHMACMD5(ByVal PlainTextString As String, ByVal Salt As String) As String
-        Dim HMACMD5EncryptedString As String = Nothing
         Dim CipherTextBuffer() As Byte = Encoding.Unicode.GetBytes(PlainTextString)
         ' The salt becomes the HMAC key as UTF-16 bytes, so "ab" is a 4-byte key. A Nothing salt
         ' throws. MD5 uses 64-byte blocks, so a salt longer than 32 characters is hashed down
@@ -47,8 +44,7 @@ Public Module Security
         Dim HMACMD5 As New HMACMD5(Encoding.Unicode.GetBytes(Salt))
         Dim HMACMD5HashResult() As Byte = HMACMD5.ComputeHash(CipherTextBuffer)
         ' HMAC output has the length of the underlying hash: 16 bytes, or 24 Base64 characters.
-        HMACMD5EncryptedString = Convert.ToBase64String(HMACMD5HashResult)
-        Return HMACMD5EncryptedString
+        Return Convert.ToBase64String(HMACMD5HashResult)
     End Function
 
     '''<summary>
@@ -60,14 +56,12 @@ Public Module Security
     '''<returns>The encrypted string.</returns>
     '''<remarks></remarks>
     Public Function EncryptStringHMACSHA1(ByVal PlainTextString As String, ByVal Salt As String) As String
-        Dim HMACSHA1EncryptedString As String = Nothing
         Dim CipherTextBuffer() As Byte = Encoding.Unicode.GetBytes(PlainTextString)
         ' SHA-1 also uses 64-byte blocks, so salts over 32 characters are hashed first. The result
         ' is 20 bytes, or 28 Base64 characters.
         Dim HMACSHA1 As New HMACSHA1(Encoding.Unicode.GetBytes(Salt))
         Dim HMACSHA1HashResult() As Byte = HMACSHA1.ComputeHash(CipherTextBuffer)
-        HMACSHA1EncryptedString = Convert.ToBase64String(HMACSHA1HashResult)
-        Return HMACSHA1EncryptedString
+        Return Convert.ToBase64String(HMACSHA1HashResult)
     End Function
 
     '''<summary>
@@ -79,14 +73,12 @@ Public Module Security
     '''<returns>The encrypted string.</returns>
     '''<remarks></remarks>
     Public Function EncryptStringHMACSHA256(ByVal PlainTextString As String, ByVal Salt As String) As String
-        Dim HMACSHA256EncryptedString As String = Nothing
         Dim CipherTextBuffer() As Byte = Encoding.Unicode.GetBytes(PlainTextString)
         ' This uses 64-byte blocks, so a salt over 32 characters is hashed first. The result is 32
         ' bytes, or 44 Base64 characters with one "=".
         Dim HMACSHA256 As New HMACSHA256(Encoding.Unicode.GetBytes(Salt))
         Dim HMACSHA256HashResult() As Byte = HMACSHA256.ComputeHash(CipherTextBuffer)
-        HMACSHA256EncryptedString = Convert.ToBase64String(HMACSHA256HashResult)
-        Return HMACSHA256EncryptedString
+        Return Convert.ToBase64String(HMACSHA256HashResult)
     End Function
 
     '''<summary>
@@ -98,14 +90,12 @@ Public Module Security
     '''<returns>The encrypted string.</returns>
     '''<remarks></remarks>
     Public Function EncryptStringHMACSHA384(ByVal PlainTextString As String, ByVal Salt As String) As String
-        Dim HMACSHA384EncryptedString As String = Nothing
         Dim CipherTextBuffer() As Byte = Encoding.Unicode.GetBytes(PlainTextString)
         ' SHA-384 works on 128-byte blocks, so a salt of up to 64 characters is used as the key
         ' unchanged. The result is 48 bytes, or 64 Base64 characters with no padding.
         Dim HMACSHA384 As New HMACSHA384(Encoding.Unicode.GetBytes(Salt))
         Dim HMACSHA384HashResult() As Byte = HMACSHA384.ComputeHash(CipherTextBuffer)
-        HMACSHA384EncryptedString = Convert.ToBase64String(HMACSHA384HashResult)
-        Return HMACSHA384EncryptedString
+        Return Convert.ToBase64String(HMACSHA384HashResult)
     End Function
 
     '''<summary>
@@ -117,14 +107,12 @@ Public Module Security
     '''<returns>The encrypted string.</returns>
     '''<remarks></remarks>
     Public Function EncryptStringHMACSHA512(ByVal PlainTextString As String, ByVal Salt As String) As String
-        Dim HMACSHA512EncryptedString As String = Nothing
         Dim CipherTextBuffer() As Byte = Encoding.Unicode.GetBytes(PlainTextString)
         ' This uses 128-byte blocks, like SHA-384. The result is 64 bytes, or 88 Base64
         ' characters.
         Dim HMACSHA512 As New HMACSHA512(Encoding.Unicode.GetBytes(Salt))
         Dim HMACSHA512HashResult() As Byte = HMACSHA512.ComputeHash(CipherTextBuffer)
-        HMACSHA512EncryptedString = Convert.ToBase64String(HMACSHA512HashResult)
-        Return HMACSHA512EncryptedString
+        Return Convert.ToBase64String(HMACSHA512HashResult)
     End Function
 
     '''<summary>
@@ -136,12 +124,10 @@ Public Module Security
     '''<returns>The encrypted string.</returns>
     '''<remarks></remarks>
     Public Function EncryptStringHMACRIPEMD160(ByVal PlainTextString As String, ByVal Salt As String) As String
-        Dim HMACRIPEMDEncryptedString As String = Nothing
         Dim CipherTextBuffer() As Byte = Encoding.Unicode.GetBytes(PlainTextString)
         Dim HMACRIPEMD160 As New HMACRIPEMD160(Encoding.Unicode.GetBytes(Salt))
         Dim HMACRIPEMDHashResult() As Byte = HMACRIPEMD160.ComputeHash(CipherTextBuffer)
-        HMACRIPEMDEncryptedString = Convert.ToBase64String(HMACRIPEMDHashResult)
-        Return HMACRIPEMDEncryptedString
+        Return Convert.ToBase64String(HMACRIPEMDHashResult)
     End Function
 
     '''<summary>
@@ -152,15 +138,13 @@ Public Module Security
     '''<returns>The encrypted string.</returns>
     '''<remarks></remarks>
     Public Function EncryptStringSHA1(ByVal PlainTextString As String) As String
-        Dim SHA1EncryptedString As String = Nothing
         Dim CipherTextBuffer() As Byte = Encoding.Unicode.GetBytes(PlainTextString)
         ' The local has the same name as the type, so the type is written in full. Create is
         ' Shared, so calling it through the not-yet-assigned local is resolved on the type and
         ' does not fail.
         Dim SHA1 As System.Security.Cryptography.SHA1 = SHA1.Create()
         Dim SHA1HashResult() As Byte = SHA1.ComputeHash(CipherTextBuffer)
-        SHA1EncryptedString = Convert.ToBase64String(SHA1HashResult)
-        Return SHA1EncryptedString
+        Return Convert.ToBase64String(SHA1HashResult)
     End Function
 
     '''<summary>
@@ -171,13 +155,11 @@ Public Module Security
     '''<returns>The encrypted string.</returns>
     '''<remarks></remarks>
     Public Function EncryptStringSHA256(ByVal PlainTextString As String) As String
-        Dim SHA256EncryptedString As String = Nothing
         Dim CipherTextBuffer() As Byte = Encoding.Unicode.GetBytes(PlainTextString)
         Dim SHA256 As System.Security.Cryptography.SHA256 = SHA256.Create()
         ' The SHA-256 result is 32 bytes, or 44 Base64 characters.
         Dim SHA256HashResult() As Byte = SHA256.ComputeHash(CipherTextBuffer)
-        SHA256EncryptedString = Convert.ToBase64String(SHA256HashResult)
-        Return SHA256EncryptedString
+        Return Convert.ToBase64String(SHA256HashResult)
     End Function
 
     '''<summary>
@@ -188,13 +170,11 @@ Public Module Security
     '''<returns>The encrypted string.</returns>
     '''<remarks></remarks>
     Public Function EncryptStringSHA384(ByVal PlainTextString As String) As String
-        Dim SHA384EncryptedString As String = Nothing
         Dim CipherTextBuffer() As Byte = Encoding.Unicode.GetBytes(PlainTextString)
         Dim SHA384 As System.Security.Cryptography.SHA384 = SHA384.Create()
         ' The SHA-384 result is 48 bytes, or 64 Base64 characters.
         Dim SHA384HashResult() As Byte = SHA384.ComputeHash(CipherTextBuffer)
-        SHA384EncryptedString = Convert.ToBase64String(SHA384HashResult)
-        Return SHA384EncryptedString
+        Return Convert.ToBase64String(SHA384HashResult)
     End Function
 
     '''<summary>
@@ -205,13 +185,11 @@ Public Module Security
     '''<returns>The encrypted string.</returns>
     '''<remarks></remarks>
     Public Function EncryptStringSHA512(ByVal PlainTextString As String) As String
-        Dim SHA512EncryptedString As String = Nothing
         Dim CipherTextBuffer() As Byte = Encoding.Unicode.GetBytes(PlainTextString)
         Dim SHA512 As System.Security.Cryptography.SHA512 = SHA512.Create()
         ' The SHA-512 result is 64 bytes, or 88 Base64 characters.
         Dim SHA512HashResult() As Byte = SHA512.ComputeHash(CipherTextBuffer)
-        SHA512EncryptedString = Convert.ToBase64String(SHA512HashResult)
-        Return SHA512EncryptedString
+        Return Convert.ToBase64String(SHA512HashResult)
     End Function
 
 End Module

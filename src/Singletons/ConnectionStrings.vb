@@ -35,7 +35,7 @@ Module ConnectionStrings
         Else
             csb.IntegratedSecurity = False
             csb.UserID = username
-            csb.Password = (password)
+            csb.Password = password
         End If
         Return csb.ConnectionString
     End Function
